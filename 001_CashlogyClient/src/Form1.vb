@@ -190,7 +190,8 @@ Public Class Form1
                 BtSTOP.Enabled = False
                 BtSTART.Enabled = False
                 BTConnexion.Enabled = True
-                ExitForce()
+                ' Posted, so that a failure during Load exits once Load is done.
+                Me.BeginInvoke(New MethodInvoker(AddressOf ExitForce))
 
             End Try
         End If

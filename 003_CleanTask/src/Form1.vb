@@ -53,7 +53,8 @@ Public Class Form1
         logForceReboot = "1"
 
         ' Closing the main form ends the application (ShutDownStyle is AfterMainFormCloses).
-        Me.Close()
+        ' The close is posted so that it runs once Load is done.
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
     End Sub
 
     Friend Property logForceReboot() As String

@@ -1,0 +1,17 @@
+#!/usr/bin/env bash
+# Builds the four programs, the stand-ins and the tests into bin/, then runs the tests under Mono
+# (on the X display in DISPLAY, :99 when unset) and prints "N passed, N failed".
+set -e
+cd "$(dirname "$0")"
+dotnet build tests/Tests.vbproj -nologo -v q
+packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
+runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+export HOME=$(mktemp -d) DISPLAY=${DISPLAY:-:99} MONO_IOMAP=all   # a new HOME: the Mono registry starts empty
+cd bin
+set +e
+mono "$runner" Tests.dll -noshadow 2>&1 | tee ../test.log
+summary=$(grep -o 'Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*, Skipped: [0-9]*' ../test.log | tail -1)
+read total errors failed skipped <<< "$(echo "$summary" | grep -o '[0-9]\+' | tr '\n' ' ')"
+[ -n "$total" ] || { echo "0 passed, 1 failed"; exit 1; }
+echo "$((total - errors - failed - skipped)) passed, $((errors + failed)) failed"
+[ $((errors + failed)) -eq 0 ]
