@@ -5,11 +5,12 @@ set -e
 cd "$(dirname "$0")"
 dotnet build tests/Tests.vbproj -nologo -v q
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
-runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+# The runner goes beside the programs, so that their Application.StartupPath is bin/ as installed.
+cp "$packages"/xunit.runner.console/2.9.3/tools/net48/* bin/
 export HOME=$(mktemp -d) DISPLAY=${DISPLAY:-:99} MONO_IOMAP=all   # a new HOME: the Mono registry starts empty
 cd bin
 set +e
-mono "$runner" Tests.dll -noshadow 2>&1 | tee ../test.log
+mono xunit.console.exe Tests.dll -noshadow 2>&1 | tee ../test.log
 summary=$(grep -o 'Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*, Skipped: [0-9]*' ../test.log | tail -1)
 read total errors failed skipped <<< "$(echo "$summary" | grep -o '[0-9]\+' | tr '\n' ' ')"
 [ -n "$total" ] || { echo "0 passed, 1 failed"; exit 1; }
