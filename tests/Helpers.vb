@@ -38,8 +38,9 @@ Module Helpers
     End Sub
 
     ''' <summary>
-    ''' Answers the next message boxes on this thread, one button each in order, as a user would;
-    ''' the list returned gets the text of each box answered.
+    ''' Answers the next dialogs shown on this thread (message boxes and other modal forms) by the
+    ''' caption of one of their buttons each, in order, as a user would; the list returned gets what
+    ''' each dialog said (its title and, for a message box, its text).
     ''' </summary>
     Function Answer(ParamArray buttons As String()) As List(Of String)
         Dim shown As New List(Of String)
@@ -47,10 +48,11 @@ Module Helpers
         AddHandler timer.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                    If f.GetType().Name <> "MessageBoxForm" OrElse shown.Count >= buttons.Length Then Continue For
+                    If Not f.Modal OrElse shown.Count >= buttons.Length Then Continue For
                     Dim b = f.Controls.OfType(Of Button).FirstOrDefault(Function(x) x.Text.Replace("&", "") = buttons(shown.Count))
                     If b Is Nothing Then Continue For
-                    shown.Add(f.Text & ": " & f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f).ToString())
+                    Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    shown.Add(f.Text & If(text Is Nothing, "", ": " & text.GetValue(f).ToString()))
                     If shown.Count = buttons.Length Then timer.Stop()
                     b.PerformClick()
                 Next
@@ -58,4 +60,9 @@ Module Helpers
         timer.Start()
         Return shown
     End Function
+
+    ''' <summary>Clicks a control or menu item as a user would, on a window that need not be shown.</summary>
+    Sub Click(item As Object)
+        item.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {GetType(EventArgs)}, Nothing).Invoke(item, {EventArgs.Empty})
+    End Sub
 End Module

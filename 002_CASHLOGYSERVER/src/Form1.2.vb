@@ -23,17 +23,17 @@ Partial Public Class Form1
     Friend WithEvents CashlogyX As System.Windows.Forms.TextBox
     Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
 
-    Dim clientSocket As TcpClient
+    Dim clientSocket As New TcpClient
     Dim clientSocket_BackOffice As TcpClient
     Dim clientSocket_paiement As TcpClient
 
     Public CashlogyClient As String
-    Public APAYER As String
-    Public RECU As String
-    Public ARENDRE As String
+    Public APAYER As String = "0"
+    Public RECU As String = "0"
+    Public ARENDRE As String = "0"
     Private CashlogyResponse As String
     Dim Busy As Boolean
-    Public END_PROCESS As Boolean
+    Public END_PROCESS As Boolean = True
     Dim connexionTCP As Boolean
 
     ''' <summary>
@@ -71,7 +71,7 @@ Partial Public Class Form1
         End Set
     End Property
 
-    Private Sub Button4_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button4.Click
 
 
         ' GetProcessesByName expects the name without path or extension, for example
@@ -99,17 +99,17 @@ Partial Public Class Form1
         ' VERIFICATION PROCESSUS EN COURS
     End Sub
 
-    Private Sub RadioButton1_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RadioButton1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RadioButton1.Click
         TextBox3.Text = "#I#"
 
     End Sub
 
-    Private Sub RadioButton2_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RadioButton2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RadioButton2.Click
         TextBox3.Text = "#F#"
 
     End Sub
 
-    Private Sub Button6_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button6_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button6.Click
 
         execute_bal(CASHLOGY)
 
@@ -121,7 +121,7 @@ Partial Public Class Form1
     ''' Starts a payment with #C#. It is refused while another process is active or while this form
     ''' has not released END_PROCESS.
     ''' </summary>
-    Private Sub Button5_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button5.Click
         LogCashlogyX = CashlogyX.Text
 
         ' AGENT NON CREDITER REFUSER PAIEMENT 
@@ -304,7 +304,7 @@ Partial Public Class Form1
     ''' Shuts down after confirmation. Each step has its own Try so one failure does not stop the
     ''' rest.
     ''' </summary>
-    Private Sub Button7_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button7_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button7.Click
 
 
         Dim Reponse As DialogResult = MessageBox.Show("CONFIRMATION ?", "CASHLOGY SERVER", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
@@ -400,7 +400,7 @@ Partial Public Class Form1
     ''' Opens the machine's back office. It is refused while a payout, payment or till request is
     ''' running, or while TCP is down.
     ''' </summary>
-    Private Sub Button8_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button8_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button8.Click
         ' ANNULER REMBOURSEMENT 
         If Busy = True Then
             Exit Sub

@@ -14,23 +14,11 @@ Partial Public Class Form1
     Public RECUclient As String
     Public ARENDREclient As String
 
-    Friend Property CashlogyLocalBusy As String
-    Friend Property RetourAmount As String
-    Friend Property CASHLOGY As String
-    Friend Property logMultiScreen As String
-    Friend Property AutoClick_OK As String
-    Friend Property logAPAYERclient As String
-    Friend Property logRECUclient As String
-    Friend Property logARENDREclient As String
-    Friend Property logGUICHET As String
-    Friend Property logdualscreen As String
-    Friend Property logModeExpress As String
-
     ''' <summary>
     ''' Manual refund of the amount in TextBox2, allowed only when no payment is running, after
     ''' confirmation and a LoginPSW check.
     ''' </summary>
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         logGUICHET = ListBox1.SelectedItem
         If ServerSocket.LogENDPROCESS = "True" Or END_PROCESS = False Then
             MsgBox("CASHLOGY OCCUPE", MsgBoxStyle.Critical, "CASHLOGY SERVER")
@@ -291,10 +279,10 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub ResponsePay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ResponsePay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResponsePay.Click
         ResponsePay.Text = ""
     End Sub
-    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         STATUT2.Text = ""
         logGUICHET = ListBox1.SelectedItem
         ' Express mode hands the sale to Button5_Click and skips the busy checks and the payment
@@ -392,7 +380,7 @@ Partial Public Class Form1
         Exit Sub
 
     End Sub
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         ' Cancel applies only while Busy is True.
         If Busy = False Then Exit Sub
         Dim result3 As DialogResult = MessageBox.Show("CONFIRMATION ?", "CASHLOGY SERVER", MessageBoxButtons.YesNo, MessageBoxIcon.Question)

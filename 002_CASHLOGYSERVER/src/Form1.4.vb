@@ -10,7 +10,7 @@ Partial Public Class Form1
     ''' Accounting opens only when idle, connected, with no local payment and after a successful
     ''' login.
     ''' </summary>
-    Private Sub Button13_Click(sender As Object, e As EventArgs)
+    Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click
         If Busy Then Exit Sub
         If Not connexionTCP Then Exit Sub
         If Busy Then Exit Sub
@@ -27,11 +27,11 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button14_Click(sender As Object, e As EventArgs)
+    Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
         ServerSocket.ShowDialog()
     End Sub
 
-    Private Sub Button17_Click(sender As Object, e As EventArgs)
+    Private Sub Button17_Click(sender As Object, e As EventArgs) Handles Button17.Click
         Try
             ' Failures to start the batch file are ignored.
             Dim Saisir_btn As New ProcessStartInfo(Application.StartupPath + "\\" + "clavier.bat")
@@ -41,7 +41,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub MenuToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub MenuToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MenuToolStripMenuItem.Click
         Dim rep As DialogResult = MessageBox.Show("CLOSE CASHLOGY SERVER ?", "CASHLOGY SERVER", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If rep = DialogResult.No Then
             Exit Sub
@@ -108,7 +108,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub TextBox2_Click(sender As Object, e As EventArgs)
+    Private Sub TextBox2_Click(sender As Object, e As EventArgs) Handles TextBox2.Click
         ' Clicking clears the amount only while it is editable, that is, when the machine is not
         ' busy.
         If TextBox2.ReadOnly Then Exit Sub
@@ -116,7 +116,7 @@ Partial Public Class Form1
         TextBox2.Focus()
     End Sub
 
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         STATUT2.Text = ServerSocket.msgReceived
         Timer1.Enabled = True
         Timer1.Interval = 500
@@ -275,6 +275,29 @@ Partial Public Class Form1
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "AutoClick_OK", value)
         End Set
     End Property
+
+    Private Declare Sub mouse_event Lib "user32" (ByVal dwFlags As Long, ByVal dx As Long, ByVal dy As Long, ByVal cButtons As Long, ByVal dwExtraInfo As Long)
+    Private Declare Function SetCursorPos Lib "user32" (ByVal X As Integer, ByVal Y As Integer) As Boolean
+
+    ''' <summary>
+    ''' Clicks the middle of the till program's button, as CashlogyClient does, from the same values
+    ''' under HKCU\Software\FensaRo: LogAutoClick ("0" = off) and the corners logTHEx1/logTHEy1 and
+    ''' logTHEx2/logTHEy2. The mouse goes back where it was.
+    ''' </summary>
+    Private Sub AutoClick()
+        Dim key As String = "HKEY_CURRENT_USER\Software\FensaRo"
+        Dim value = Function(name As String) CInt(If(My.Computer.Registry.GetValue(key, name, Nothing), "0"))
+        If value("LogAutoClick") = 0 Then Exit Sub
+        Dim X As Integer = MousePosition.X
+        Dim Y As Integer = MousePosition.Y
+        SetCursorPos(value("logTHEx1") + ((value("logTHEx2") - value("logTHEx1")) / 2), value("logTHEy1") + ((value("logTHEy2") - value("logTHEy1")) / 2))
+        Threading.Thread.Sleep(250)
+        mouse_event(&H2 Or &H8400, value("logTHEx1"), value("logTHEy1"), 0, 0)
+        Threading.Thread.Sleep(250)
+        mouse_event(&H4 Or &H8400, value("logTHEx1"), value("logTHEy1"), 0, 0)
+        Threading.Thread.Sleep(250)
+        SetCursorPos(X, Y)
+    End Sub
     Public Sub StartPaiementClient(ByVal value As String)
         TextBox2.Text = value
         TextBox2.Refresh()

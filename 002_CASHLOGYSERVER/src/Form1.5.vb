@@ -94,6 +94,8 @@ Partial Public Class Form1
 
 
     'MULTIDISPLAY******************************************
+    Public Delegate Sub setProgressDelegate(ByVal paramValue1 As String, ByVal paramValue2 As String, ByVal paramValue3 As String, ByVal MyForm As String)
+
     Public Sub setProgress(ByVal paramValue1 As String, _
 ByVal paramValue2 As String, _
 ByVal paramValue3 As String, _
@@ -229,16 +231,28 @@ ByVal MyForm As String)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "logModeExpress", Value)
         End Set
     End Property
+    Friend Property LogScanFileAuto() As String
+        Get
+            If My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "LogScanFileAuto", Nothing) Is Nothing Then
+                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "LogScanFileAuto", "0")
+                Return "0"
+            End If
+            Return ((My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "LogScanFileAuto", Nothing)).ToString)
+        End Get
+        Set(ByVal Value As String)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "LogScanFileAuto", Value)
+        End Set
+    End Property
     '*******************************************************
-    Private Sub LicenceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LicenceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LicenceToolStripMenuItem.Click
         License.ShowDialog()
     End Sub
 
-    Private Sub ContactToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ContactToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ContactToolStripMenuItem1.Click
         Process.Start("http://WWW.mitarel.EU")
     End Sub
 
-    Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
         LoginPSW.ShowDialog()
     End Sub
 
@@ -246,7 +260,7 @@ ByVal MyForm As String)
 
     End Sub
 
-    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
         Dim answer As DialogResult
         answer = MessageBox.Show("CONFIRMATION ?", "CASHLOGY SERVER", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If answer = Windows.Forms.DialogResult.No Then
@@ -297,7 +311,7 @@ ByVal MyForm As String)
             End Try
         End If
     End Sub
-    Private Sub ActiverDisplay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ActiverDisplay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActiverDisplay.Click
         LogCashlogyX = CashlogyX.Text
         If ActiverDisplay.Checked = True Then
             logdualscreen = "1"
@@ -329,7 +343,7 @@ ByVal MyForm As String)
             logdualscreen = "0"
         End If
     End Sub
-    Private Sub ip_txt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ip_txt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ip_txt.Click
 
         LoginPSW.ShowDialog()
         If LoginPSW.Acces = False Then
@@ -340,7 +354,7 @@ ByVal MyForm As String)
         End If
     End Sub
 
-    Private Sub port_txt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub port_txt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles port_txt.Click
         LoginPSW.ShowDialog()
         If LoginPSW.Acces = False Then
             TextBox1.Focus()
@@ -350,7 +364,7 @@ ByVal MyForm As String)
         End If
     End Sub
 
-    Private Sub UpdateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateToolStripMenuItem.Click
         FolderBrowserDialog1.SelectedPath = Application.StartupPath
         FolderBrowserDialog1.ShowDialog()
         Dim Myfile As String = FolderBrowserDialog1.SelectedPath
@@ -368,7 +382,7 @@ ByVal MyForm As String)
     End Sub
 
 
-    Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click
         TextBox2.Text = ""
 
     End Sub
@@ -378,6 +392,35 @@ ByVal MyForm As String)
         Else
             logModeExpress = "0"
         End If
+    End Sub
+
+    Private Sub ScanFileAuto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScanFileAuto.Click
+        If ScanFileAuto.Checked = True Then
+            LogScanFileAuto = "1"
+            Timer2.Enabled = True
+        Else
+            LogScanFileAuto = "0"
+            Timer2.Enabled = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Reads amount.txt beside the exe, as CashlogyClient does; a non-zero amount starts that payment
+    ''' as Button12 does when the machine is free, and 0 is written back.
+    ''' </summary>
+    Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
+        Dim amountFile As String = Application.StartupPath & "\\amount.txt"
+        If Busy Or END_PROCESS = False Or ServerSocket.LogENDPROCESS = "True" Or Not System.IO.File.Exists(amountFile) Then Exit Sub
+        Dim file1Contents As String = My.Computer.FileSystem.ReadAllText(amountFile)
+        If IsNumeric(file1Contents) AndAlso CDbl(file1Contents) <> 0 Then
+            System.IO.File.WriteAllText(amountFile, FormatNumber(0))
+            TextBox2.Text = file1Contents
+            Button12_Click(sender, e)
+        End If
+    End Sub
+
+    Private Sub PrinterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrinterToolStripMenuItem.Click
+        PrinterSetting.ShowDialog()
     End Sub
 
     Private Sub Button29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button29.Click
@@ -435,7 +478,7 @@ ByVal MyForm As String)
 
 
                     Try
-                        Dim StartInfo As New ProcessStartInfo(Application.StartupPath & "\\CleanTask.exe")
+                        Dim StartInfo As New ProcessStartInfo(System.IO.Path.Combine(Application.StartupPath, "CleanTask.exe"))
                         StartInfo.WindowStyle = ProcessWindowStyle.Hidden
                         Process.Start(StartInfo)
 
@@ -454,13 +497,13 @@ ByVal MyForm As String)
         End If
     End Sub
 
-    Private Sub TextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox2.KeyPress
         If e.KeyChar = Chr(13) Then
             Button12_Click(sender, e)
         End If
     End Sub
 
-    Private Sub Panel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel1.Click
         TextBox2.Focus()
     End Sub
 
@@ -506,7 +549,7 @@ ByVal MyForm As String)
     Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
             Try
-                Dim StartInfo As New ProcessStartInfo(Application.StartupPath & "\\CleanTask.exe")
+                Dim StartInfo As New ProcessStartInfo(System.IO.Path.Combine(Application.StartupPath, "CleanTask.exe"))
                 StartInfo.WindowStyle = ProcessWindowStyle.Hidden
                 Process.Start(StartInfo)
 

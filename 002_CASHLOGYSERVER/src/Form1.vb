@@ -23,6 +23,9 @@ Partial Public Class Form1
     Friend WithEvents PrinterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
 
+    ' The admin password, set by Form1_Load from the licence and checked by LoginPSW.
+    Friend AdminLOGIN As String = ""
+
     ''' <summary>
     ''' Order matters here: the rental end check can stop the load early, before the licence check,
     ''' the connection and the display setup. Shared state is reset before the connection is opened
@@ -124,6 +127,7 @@ Partial Public Class Form1
             Application.Exit()
 
             Button12.Visible = False
+            Exit Sub
 
         End If
 
@@ -211,7 +215,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
         If connexionTCP = False Then
         Else
             ' An empty command returns before logForceReboot is set.
@@ -279,7 +283,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         Try
             If connexionTCP = False Then
 
@@ -315,7 +319,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub Button3_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
         ' exe file selection
         Dim saveFileDialog1 As New OpenFileDialog()
 
