@@ -11,6 +11,11 @@ Module Helpers
         Return Path.GetDirectoryName(GetType(Helpers).Assembly.Location)
     End Function
 
+    ''' <summary>Empties the programs' registry key, as on a machine where they never ran.</summary>
+    Sub ClearRegistry()
+        Registry.CurrentUser.DeleteSubKeyTree("Software\MITAREL\Cashlogy", False)
+    End Sub
+
     Function RegValue(name As String) As String
         Dim v = Registry.GetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", name, Nothing)
         Return If(v Is Nothing, Nothing, v.ToString())
@@ -22,6 +27,7 @@ Module Helpers
         info.WorkingDirectory = BinDir()
         info.UseShellExecute = False
         info.RedirectStandardOutput = True
+        info.RedirectStandardError = True
         Dim p As Process = Process.Start(info)
         WaitFor(Function() Process.GetProcessesByName(name).Length > 0)
         Return p

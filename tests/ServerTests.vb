@@ -1,15 +1,13 @@
 Imports CASHLOGYSERVER
 Imports Xunit
+Imports Xunit.Abstractions
 
-''' <summary>The server's window. Each test but the first begins behind the licence check.</summary>
+<Assembly: TestCollectionOrderer("Tests.LastCollectionOrderer", "Tests")>
+
+''' <summary>The server's window: the tests begin behind the licence check.</summary>
 Public Class ServerTests
-    <Fact>
-    Public Sub StartWithoutALicenceShowsLicenseErrorAndTheLicenceScreenAndEnds()
-        Dim form As New Form1()
-        Dim shown = Answer("OK", "ENREGISTRER", "Yes")
-        form.Show()
-        Assert.Equal({"CASHLOGY SERVER: LICENSE ERROR ! ", "LICENCE", "CASHLOGY SERVER: CLOSE CASHLOGY SERVER ?"}, shown)
-        Assert.True(form.IsDisposed)
+    Public Sub New()
+        ClearRegistry()
     End Sub
 
     <Fact>
@@ -46,4 +44,28 @@ Public Class ServerTests
         Click(form.Button18)
         Assert.Equal("", form.TextBox2.Text)
     End Sub
+End Class
+
+''' <summary>
+''' The server's start without a licence. Under Mono its Application.Exit also ends the message loops
+''' that come after it on the test thread, so LastCollectionOrderer runs it last.
+''' </summary>
+Public Class LicenceStartTests
+    <Fact>
+    Public Sub StartWithoutALicenceShowsLicenseErrorAndTheLicenceScreenAndEnds()
+        ClearRegistry()
+        Dim form As New Form1()
+        Dim shown = Answer("OK", "ENREGISTRER", "Yes")
+        form.Show()
+        Assert.Equal({"CASHLOGY SERVER: LICENSE ERROR ! ", "LICENCE", "CASHLOGY SERVER: CLOSE CASHLOGY SERVER ?"}, shown)
+        Assert.True(form.IsDisposed)
+    End Sub
+End Class
+
+Public Class LastCollectionOrderer
+    Implements ITestCollectionOrderer
+
+    Public Function OrderTestCollections(collections As IEnumerable(Of ITestCollection)) As IEnumerable(Of ITestCollection) Implements ITestCollectionOrderer.OrderTestCollections
+        Return collections.OrderBy(Function(c) c.DisplayName.Contains("LicenceStartTests"))
+    End Function
 End Class
