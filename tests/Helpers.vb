@@ -38,28 +38,38 @@ Module Helpers
         Dim limit As Date = Now.AddSeconds(seconds)
         While Not condition()
             If Now > limit Then Assert.True(False, "timed out")
-            Application.DoEvents()
+            Try
+                Application.DoEvents()
+            Catch ex As InvalidOperationException
+                ' Mono's window bookkeeping races with the programs' worker threads, which update
+                ' the window too; the next round of messages goes on.
+            End Try
             Threading.Thread.Sleep(50)
         End While
     End Sub
 
     ''' <summary>
-    ''' Answers the next dialogs shown on this thread (message boxes and other modal forms) by the
-    ''' caption of one of their buttons each, in order, as a user would; the list returned gets what
-    ''' each dialog said (its title and, for a message box, its text).
+    ''' Answers the next dialogs shown on this thread (message boxes and other modal forms), in order,
+    ''' as a user would: each answer is the caption of the button to click, after "text=>" when the
+    ''' text is first typed in the dialog's entry field. The list returned gets what each dialog said
+    ''' (its title and, for a message box, its text).
     ''' </summary>
-    Function Answer(ParamArray buttons As String()) As List(Of String)
+    Function Answer(ParamArray answers As String()) As List(Of String)
         Dim shown As New List(Of String)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                    If Not f.Modal OrElse shown.Count >= buttons.Length Then Continue For
-                    Dim b = f.Controls.OfType(Of Button).FirstOrDefault(Function(x) x.Text.Replace("&", "") = buttons(shown.Count))
+                    If Not f.Modal OrElse shown.Count >= answers.Length Then Continue For
+                    Dim parts As String() = answers(shown.Count).Split({"=>"}, StringSplitOptions.None)
+                    Dim b = AllControls(f).OfType(Of Button).FirstOrDefault(Function(x) x.Text.Replace("&", "") = parts.Last())
                     If b Is Nothing Then Continue For
+                    If parts.Length = 2 Then
+                        AllControls(f).First(Function(c) (TypeOf c Is TextBox AndAlso Not CType(c, TextBox).ReadOnly) OrElse (TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown)).Text = parts(0)
+                    End If
                     Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                     shown.Add(f.Text & If(text Is Nothing, "", ": " & text.GetValue(f).ToString()))
-                    If shown.Count = buttons.Length Then timer.Stop()
+                    If shown.Count = answers.Length Then timer.Stop()
                     b.PerformClick()
                 Next
             End Sub
@@ -67,8 +77,64 @@ Module Helpers
         Return shown
     End Function
 
+    Private Function AllControls(parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
     ''' <summary>Clicks a control or menu item as a user would, on a window that need not be shown.</summary>
     Sub Click(item As Object)
         item.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {GetType(EventArgs)}, Nothing).Invoke(item, {EventArgs.Empty})
     End Sub
+
+    ''' <summary>The processes whose command line runs the given program.</summary>
+    Function RunningWith(program As String) As Integer()
+        Return IO.Directory.GetDirectories("/proc").Where(Function(d) Char.IsDigit(IO.Path.GetFileName(d)(0))).Where(
+            Function(d)
+                Try
+                    Return IO.File.ReadAllText(d & "/cmdline").Contains(program)
+                Catch
+                    Return False
+                End Try
+            End Function).Select(Function(d) CInt(IO.Path.GetFileName(d))).ToArray()
+    End Function
 End Module
+
+''' <summary>
+''' The cash machine stand-in, started for a test: money is inserted by typing on its console, and
+''' what it prints (each command and its answer) is kept.
+''' </summary>
+Class Machine
+    Implements IDisposable
+    Private ReadOnly program As Process
+    Private ReadOnly lines As New List(Of String)
+
+    Sub New()
+        Dim info As New ProcessStartInfo("mono", "CashMachine.exe") With {.WorkingDirectory = BinDir(), .UseShellExecute = False,
+            .RedirectStandardInput = True, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        program = Process.Start(info)
+        AddHandler program.OutputDataReceived,
+            Sub(sender, e)
+                SyncLock lines
+                    If e.Data IsNot Nothing Then lines.Add(e.Data)
+                End SyncLock
+            End Sub
+        program.BeginOutputReadLine()
+        WaitFor(Function() Saw("cash machine on"))
+    End Sub
+
+    Function Saw(text As String) As Boolean
+        SyncLock lines
+            Return lines.Any(Function(l) l.Contains(text))
+        End SyncLock
+    End Function
+
+    Sub Insert(cents As Integer)
+        program.StandardInput.WriteLine(cents)
+        program.StandardInput.Flush()
+    End Sub
+
+    Sub Dispose() Implements IDisposable.Dispose
+        If Not program.HasExited Then program.Kill()
+        program.WaitForExit()
+    End Sub
+End Class

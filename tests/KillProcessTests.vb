@@ -11,18 +11,6 @@ Public Class KillProcessTests
         form.Show()
     End Sub
 
-    ''' <summary>The processes whose command line runs the given program.</summary>
-    Private Shared Function RunningWith(program As String) As Integer()
-        Return Directory.GetDirectories("/proc").Where(Function(d) Char.IsDigit(Path.GetFileName(d)(0))).Where(
-            Function(d)
-                Try
-                    Return File.ReadAllText(d & "/cmdline").Contains(program)
-                Catch
-                    Return False
-                End Try
-            End Function).Select(Function(d) CInt(Path.GetFileName(d))).ToArray()
-    End Function
-
     <Fact>
     Public Sub Button1EndsBothTillProgramsAndStartsAgainTheOneNamed()
         Registry.SetValue("HKEY_CURRENT_USER\Software\MitaRel\Database", "MyName", "RestoConcept")

@@ -254,10 +254,9 @@ Partial Public Class Form1
             serverStream_paiement.Flush()
 
 
-            ' The array holds 65537 bytes. Read throws if ReceiveBufferSize is larger than that,
-            ' and one Read returns only what has arrived so far.
+            ' The array holds 65537 bytes, and one Read returns only what has arrived so far.
             Dim inStream_paiement As Byte() = New Byte(65536) {}
-            serverStream_paiement.Read(inStream_paiement, 0, clientSocket_paiement.ReceiveBufferSize)
+            serverStream_paiement.Read(inStream_paiement, 0, inStream_paiement.Length)
             ' The whole array is decoded, so the text after the last '#' ends with the unused zero
             ' bytes as NUL characters.
             Response_Srv = System.Text.Encoding.ASCII.GetString(inStream_paiement)
@@ -477,7 +476,7 @@ Partial Public Class Form1
             serverStream_paiement.Flush()
 
             Dim inStream_paiement As Byte() = New Byte(65536) {}
-            serverStream_paiement.Read(inStream_paiement, 0, clientSocket.ReceiveBufferSize)
+            serverStream_paiement.Read(inStream_paiement, 0, inStream_paiement.Length)
             Dim Response_Srv = System.Text.Encoding.ASCII.GetString(inStream_paiement)
             clientSocket_BackOffice.Close()
             ' AFFICHER BACKOFFICE 
@@ -536,7 +535,7 @@ Partial Public Class Form1
             serverStream_paiement.Flush()
 
             Dim inStream_paiement As Byte() = New Byte(65536) {}
-            serverStream_paiement.Read(inStream_paiement, 0, clientSocket_paiement.ReceiveBufferSize)
+            serverStream_paiement.Read(inStream_paiement, 0, inStream_paiement.Length)
             Response_Srv = System.Text.Encoding.ASCII.GetString(inStream_paiement)
             ProcessWaiting.Close()
             ' PROCESS EN COURS 
@@ -617,7 +616,7 @@ Partial Public Class Form1
 
 
             Dim inStream_paiement As Byte() = New Byte(65536) {}
-            serverStream_paiement.Read(inStream_paiement, 0, clientSocket_paiement.ReceiveBufferSize)
+            serverStream_paiement.Read(inStream_paiement, 0, inStream_paiement.Length)
             Dim Response_Srv As String = System.Text.Encoding.ASCII.GetString(inStream_paiement)
 
             ' PROCESS EN COURS 
@@ -657,7 +656,7 @@ Partial Public Class Form1
 
 
             Dim inStream_paiement As Byte() = New Byte(65536) {}
-            serverStream_paiement.Read(inStream_paiement, 0, clientSocket_paiement.ReceiveBufferSize)
+            serverStream_paiement.Read(inStream_paiement, 0, inStream_paiement.Length)
             Dim Response_Srv As String = System.Text.Encoding.ASCII.GetString(inStream_paiement)
             Dim Tableau() As String
             Tableau = Split(Response_Srv, "#")
@@ -716,7 +715,7 @@ Partial Public Class Form1
 
 
             Dim inStream_paiement_rendre As Byte() = New Byte(65536) {}
-            serverStream_paiement_rendre.Read(inStream_paiement_rendre, 0, clientSocket_paiement.ReceiveBufferSize)
+            serverStream_paiement_rendre.Read(inStream_paiement_rendre, 0, inStream_paiement_rendre.Length)
             Response_Srv_rendre = System.Text.Encoding.ASCII.GetString(inStream_paiement_rendre)
             ' ANALYSE ENVOI COMMANDE
 

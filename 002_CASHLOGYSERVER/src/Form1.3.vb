@@ -82,7 +82,7 @@ Partial Public Class Form1
             serverStream.Flush()
 
             Dim inStream As [Byte]() = New [Byte](65536) {}
-            serverStream.Read(inStream, 0, clientSocket.ReceiveBufferSize)
+            serverStream.Read(inStream, 0, inStream.Length)
             Dim returndata As String = System.Text.Encoding.ASCII.GetString(inStream)
             CashlogyResponse = returndata
             ServerSocket.LogCashlogyResponse = CashlogyResponse
@@ -204,7 +204,7 @@ Partial Public Class Form1
                 serverStream.Write(outStream, 0, outStream.Length)
                 serverStream.Flush()
                 Dim inStream As [Byte]() = New [Byte](65536) {}
-                serverStream.Read(inStream, 0, clientSocket.ReceiveBufferSize)
+                serverStream.Read(inStream, 0, inStream.Length)
                 ' The whole buffer is decoded, so the text ends in NUL characters; they fall into
                 ' the field after the last "#", leaving reply(1) and reply(2) intact when the
                 ' reply ends with "#".
@@ -451,7 +451,7 @@ Partial Public Class Form1
             serverStream.Flush()
 
             Dim inStream As [Byte]() = New [Byte](65536) {}
-            serverStream.Read(inStream, 0, clientSocket.ReceiveBufferSize)
+            serverStream.Read(inStream, 0, inStream.Length)
             Dim returndata As String = System.Text.Encoding.ASCII.GetString(inStream)
 
             Dim reply() As String = Split(returndata, "#", , CompareMethod.Binary)
@@ -490,7 +490,7 @@ Partial Public Class Form1
             serverStream.Flush()
 
             Dim inStream As [Byte]() = New [Byte](65536) {}
-            serverStream.Read(inStream, 0, clientSocket.ReceiveBufferSize)
+            serverStream.Read(inStream, 0, inStream.Length)
             Dim returndata As String = System.Text.Encoding.ASCII.GetString(inStream)
 
             Dim reply() As String = Split(returndata, "#", , CompareMethod.Binary)

@@ -384,7 +384,7 @@ Partial Public Class Form1
             ' The array is 65537 bytes, so unused bytes stay zero and appear as NUL characters at
             ' the end of returndata.
             inStream = New Byte((65536)) {}
-            serverStream.Read(inStream, 0, CInt(clientSocket.ReceiveBufferSize))
+            serverStream.Read(inStream, 0, inStream.Length)
             Dim returndata As String = ASCIIEncoding.ASCII.GetString(inStream)
             CashlogyResponse = returndata
             ServerSocket.LogCashlogyResponse = CashlogyResponse

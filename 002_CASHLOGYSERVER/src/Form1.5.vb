@@ -31,7 +31,7 @@ Partial Public Class Form1
                 serverStream.Write(bsend, 0, bsend.Length)
                 serverStream.Flush()
                 Dim bresult As Byte() = New Byte(65536) {}
-                serverStream.Read(bresult, 0, CInt(CashlogyTcpClient.ReceiveBufferSize))
+                serverStream.Read(bresult, 0, bresult.Length)
                 Dim replystr As String = System.Text.ASCIIEncoding.ASCII.GetString(bresult)
                 CashlogyResponse = replystr
                 ServerSocket.LogCashlogyResponse = CashlogyResponse

@@ -237,7 +237,7 @@ Partial Public Class Form1
                 CashStream.Flush()
 
                 Dim inStream(65536) As Byte
-                CashStream.Read(inStream, 0, CInt(clientSocket.ReceiveBufferSize))
+                CashStream.Read(inStream, 0, inStream.Length)
                 ' The reply is split on "#", so field 1 is the status. For example, "#0#..." gives
                 ' resultat(1) = "0". A reply with no "#" throws, and the Catch silently discards
                 ' it.

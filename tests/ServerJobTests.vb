@@ -1,0 +1,180 @@
+Imports System.IO
+Imports CASHLOGYSERVER
+Imports Xunit
+
+''' <summary>
+''' The server's own jobs against the cash machine stand-in. Each test begins behind the licence
+''' check, with the window as it stands once started.
+''' </summary>
+Public Class ServerJobTests
+    Implements IDisposable
+    Private ReadOnly machine As New Machine()
+    Private ReadOnly form As Form1
+
+    Public Sub New()
+        ClearRegistry()
+        form = Started()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        form.Dispose()
+        machine.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' The server's window once started: shown without its Load (the licence check), the first
+    ''' counter chosen and the machine connected with Button1, as the Load does.
+    ''' </summary>
+    Friend Shared Function Started() As Form1
+        CASHLOGYSERVER.My.MyProject.Forms.Form1 = Nothing
+        Dim window As Form1 = CASHLOGYSERVER.My.MyProject.Forms.Form1
+        RemoveHandler window.Load, DirectCast([Delegate].CreateDelegate(GetType(EventHandler), window, "Form1_Load"), EventHandler)
+        window.Show()
+        window.ListBox1.SelectedIndex = 0
+        window.Button1.PerformClick()
+        WaitFor(Function() window.STATUT.Text.Contains("DISPONIBLE"))
+        Return window
+    End Function
+
+    Private Sub Pay(amount As String)
+        form.TextBox2.Text = amount
+        form.TextBox2.GetType().GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.TextBox2, {New KeyPressEventArgs(ChrW(13))})
+        WaitFor(Function() machine.Saw("#B#0#0#0#"))
+    End Sub
+
+    <Fact>
+    Public Sub LocalPaymentTakesTheMoneyAndPaysOutTheChange()
+        Pay("10")
+        WaitFor(Function() machine.Saw("#Q# -> #0#0#"))
+        machine.Insert(1500)
+        WaitFor(Function() machine.Saw("#P#500#0#0#0# -> #0#500#"))
+        WaitFor(Function() form.STATUT.Text.Contains("DISPONIBLE") And form.TextBox5.Text = "0.00")
+        Assert.Equal({"0.00", "0.00"}, {form.TextBox6.Text, form.TextBox7.Text})
+    End Sub
+
+    <Fact>
+    Public Sub ExpressSaleHandsButton12OverToButton5()
+        Click(form.ModeExpress)
+        form.TextBox2.Text = "12.5"
+        Dim inserting = Task.Run(Sub()
+                                     While Not machine.Saw("express sale: insert 1250")
+                                         Threading.Thread.Sleep(50)
+                                     End While
+                                     machine.Insert(1250)
+                                 End Sub)
+        form.Button12.PerformClick()
+        inserting.Wait()
+        Assert.True(machine.Saw("-> #0#1250#"))
+        Assert.StartsWith("#0#1250#", form.ResponsePay.Text)
+        Assert.Contains("DISPONIBLE", form.STATUT.Text)
+    End Sub
+
+    <Fact>
+    Public Sub CancelPaysBackWhatWasTaken()
+        Pay("10")
+        machine.Insert(300)
+        WaitFor(Function() form.TextBox6.Text = "3.00")
+        Dim shown = Answer("Yes")
+        form.Button11.PerformClick()
+        Assert.Equal({"CASHLOGY SERVER: CONFIRMATION ?"}, shown)
+        Assert.True(machine.Saw("#!# -> #WR:CANCEL#"))
+        Assert.True(machine.Saw("#P#300#0#0#0# -> #0#300#"))
+
+        Pay("8")
+        machine.Insert(200)
+        WaitFor(Function() form.TextBox6.Text = "2.00")
+        form.StopForcePaiementToolStripMenuItem.PerformClick()
+        Assert.True(machine.Saw("#P#200#0#0#0# -> #0#200#"))
+    End Sub
+
+    <Fact>
+    Public Sub ManualRefundAfterConfirmationAndLogin()
+        form.TextBox2.Text = "4.5"
+        Dim shown = Answer("Yes", "OK")
+        form.Button10.PerformClick()
+        Assert.Equal({"CASHLOGY SERVER: CONFIRMATION ?", "LOGIN"}, shown)
+        Assert.True(machine.Saw("#P#450#0#0#0# -> #0#450#"))
+    End Sub
+
+    <Fact>
+    Public Sub BackOfficeAfterLogin()
+        Answer("OK")
+        form.Button8.PerformClick()
+        Assert.True(machine.Saw("#G#1#1#1#1#1#1#1#1#1#1#1#l#1#1# -> #0#"))
+        Assert.StartsWith("#0#", form.ResponsePay.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AccountingAfterLoginOnly()
+        form.AdminLOGIN = "2606"
+        Answer("2607=>OK")
+        form.Button13.PerformClick()
+        Assert.False(machine.Saw("#D#1#"))
+        Answer("2606=>OK")
+        form.Button13.PerformClick()
+        Assert.True(machine.Saw("#D#1# -> #0#"))
+    End Sub
+
+    <Fact>
+    Public Sub RawInitCommandShowsTheReply()
+        Click(form.RadioButton1)
+        form.Button2.PerformClick()
+        Assert.True(machine.Saw("#I# -> #0#"))
+        Assert.StartsWith("#0#", form.TextBox4.Text)
+        Assert.StartsWith("#0#", form.ResponsePay.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AmountFileStartsAPayment()
+        Click(form.ScanFileAuto)
+        File.WriteAllText(Path.Combine(BinDir(), "amount.txt"), "7.5")
+        WaitFor(Function() machine.Saw("#B#0#0#0#"))
+        Assert.Equal("0.00", File.ReadAllText(Path.Combine(BinDir(), "amount.txt")))
+        machine.Insert(750)
+        WaitFor(Function() form.STATUT.Text.Contains("DISPONIBLE") And form.TextBox5.Text = "0.00")
+    End Sub
+
+    <Fact>
+    Public Sub MachineProgramIsChosenStartedAndLookedFor()
+        Answer(Path.Combine(BinDir(), "CashDro.exe") & "=>Open")
+        form.Button3.PerformClick()
+        Assert.Equal(Path.Combine(BinDir(), "CashDro.exe"), RegValue("path"))
+        Dim shown = Answer("OK")
+        form.Button4.PerformClick()
+        Assert.Equal({"CashlogyServer: NON TROUVER"}, shown)
+        Dim cashDro As Process = StartNamed("CashDro")
+        shown = Answer("OK")
+        form.Button4.PerformClick()
+        Assert.Equal({"CashlogyServer: TROUVER"}, shown)
+        cashDro.Kill()
+        form.Button6.PerformClick()
+        WaitFor(Function() RunningWith("CashDro.exe").Length > 0)
+        For Each id In RunningWith("CashDro.exe")
+            Process.GetProcessById(id).Kill()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub MachineAddressIsUnlockedAfterLoginAndStored()
+        Answer("OK", "OK")
+        Click(form.ip_txt)
+        Click(form.port_txt)
+        Assert.False(form.ip_txt.ReadOnly Or form.port_txt.ReadOnly)
+        form.ip_txt.Text = " 127.0.0.2 "
+        form.port_txt.Text = "8093"
+        Answer("Yes")
+        ' The restart ends the program: here, in the test runner's domain, Mono refuses it.
+        Assert.Throws(Of NotSupportedException)(Sub() form.Button15.PerformClick())
+        Assert.Equal({"127.0.0.2", "8093"}, {RegValue("CashlogyIP"), RegValue("CashlogyPORT")})
+        Assert.True(machine.Saw("#E# -> #0#"))
+    End Sub
+
+    <Fact>
+    Public Sub PaymentWithTheMachineStoppedShowsTheConnectionError()
+        machine.Dispose()
+        form.TextBox2.Text = "5"
+        Dim shown = Answer("OK")
+        form.Button12.PerformClick()
+        Assert.Equal({"CashlogyServer: Connection refused"}, shown)
+    End Sub
+End Class
