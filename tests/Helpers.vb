@@ -123,8 +123,13 @@ Class Machine
     End Sub
 
     Function Saw(text As String) As Boolean
+        Return Count(text) > 0
+    End Function
+
+    ''' <summary>How many lines it printed with the text.</summary>
+    Function Count(text As String) As Integer
         SyncLock lines
-            Return lines.Any(Function(l) l.Contains(text))
+            Return lines.Where(Function(l) l.Contains(text)).Count()
         End SyncLock
     End Function
 
