@@ -81,9 +81,25 @@ Module Helpers
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
-    ''' <summary>Clicks a control or menu item as a user would, on a window that need not be shown.</summary>
-    Sub Click(item As Object)
-        item.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {GetType(EventArgs)}, Nothing).Invoke(item, {EventArgs.Empty})
+    ''' <summary>Does what a user does in the next dialog shown on this thread.</summary>
+    Sub OnNextDialog(act As Action(Of Form))
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
+                If dialog Is Nothing Then Exit Sub
+                timer.Stop()
+                act(dialog)
+            End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Clicks (or, with "OnDoubleClick", double-clicks) a control or menu item as a user would, on a
+    ''' window that need not be shown.
+    ''' </summary>
+    Sub Click(item As Object, Optional raise As String = "OnClick")
+        item.GetType().GetMethod(raise, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {GetType(EventArgs)}, Nothing).Invoke(item, {EventArgs.Empty})
     End Sub
 
     ''' <summary>The processes whose command line runs the given program.</summary>

@@ -107,6 +107,40 @@ Public Class EndingTests
                 End Using
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ClientStartWithNoServerSaysSoAndEnds()
+        OnOwnThread(
+            Sub()
+                ClearRegistry()
+                CashlogyClient.My.MyProject.Forms.Form1 = Nothing
+                Dim client As CashlogyClient.Form1 = CashlogyClient.My.MyProject.Forms.Form1
+                Dim shown = Answer("OK")
+                client.Show()
+                Assert.Equal({"CAHSLOGY SERVER: CAHSLOGY SERVER NO FOUND ! "}, shown)
+                WaitFor(Function() client.IsDisposed)
+                Assert.Equal(FormatNumber(0), IO.File.ReadAllText(IO.Path.Combine(BinDir(), "amount.txt")))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClientCloseAsksThenEndsAndResetsTheAmountFile()
+        OnOwnThread(
+            Sub()
+                ClearRegistry()
+                IO.File.WriteAllText(IO.Path.Combine(BinDir(), "amount.txt"), "5")
+                CashlogyClient.My.MyProject.Forms.Form1 = Nothing
+                Dim client As CashlogyClient.Form1 = CashlogyClient.My.MyProject.Forms.Form1
+                RemoveHandler client.Load, DirectCast([Delegate].CreateDelegate(GetType(EventHandler), client, "Form1_Load"), EventHandler)
+                client.Show()
+                Dim shown = Answer("Yes")
+                client.BTclose.PerformClick()
+                Assert.Equal({"CASHLOGY SERVER: CONFIRMATION CLOSE ?"}, shown)
+                Assert.Equal("-1", RegValue("PaymentStatus"))
+                Assert.Equal(FormatNumber(0), IO.File.ReadAllText(IO.Path.Combine(BinDir(), "amount.txt")))
+                WaitFor(Function() client.IsDisposed)
+            End Sub)
+    End Sub
 End Class
 
 Public Class LastCollectionOrderer

@@ -116,4 +116,76 @@ Public Class TillTests
             Assert.True(first.Connected)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AmountFileStartsTheTillPaymentAndMinus780626OpensTheSettings()
+        Dim client = Till()
+        Dim amountFile As String = Path.Combine(BinDir(), "amount.txt")
+        Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "Arrondi", "1")
+        File.WriteAllText(amountFile, "7")
+        WaitFor(Function() ServerSocket.msgReceived = FormatNumber(7, 2) And machine.Saw("#B#0#0#0#"))
+        Assert.Equal(FormatNumber(0), File.ReadAllText(amountFile))
+        machine.Insert(700)
+        WaitFor(Function() client.END_PROCESS And ServerSocket.CashlogyClientBusy = "0")
+        File.WriteAllText(amountFile, "-780626")
+        WaitFor(Function() client.GroupConfig.Visible)
+        Assert.False(client.Timer1.Enabled Or client.Timer2.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub NonNumericTotalIsRefused()
+        Dim client = Till()
+        client.TextBox2.Text = "abc"
+        Dim shown = Answer("OK")
+        client.BtSTART.PerformClick()
+        Assert.Equal({"CASHLOGY CLIENT: TOTAL ERROR : abc"}, shown)
+        Assert.False(machine.Saw("#B#"))
+    End Sub
+
+    <Fact>
+    Public Sub KeypadBuildsTheAmountUnlessTheKeyboardIsLocked()
+        Dim client = Till()
+        OnNextDialog(
+            Sub(dialog)
+                Dim keypad = CType(dialog, CashlogyClient.Clavier)
+                keypad.Button1.PerformClick()
+                keypad.Button2.PerformClick()
+                keypad.Button12.PerformClick()
+                keypad.Button5.PerformClick()
+                Click(keypad.PictureBox14)
+            End Sub)
+        Click(client.TextBox2)
+        Assert.Equal("12,5", client.TextBox2.Text)
+
+        Dim shown = Answer("OK")
+        OnNextDialog(
+            Sub(dialog)
+                Dim keypad = CType(dialog, CashlogyClient.Clavier)
+                keypad.Button12.PerformClick()
+                Click(keypad.PictureBox14)
+                Click(keypad.PictureBox1)
+            End Sub)
+        Click(client.TextBox2)
+        Assert.Equal({"CashlogyClient: Erreur ,"}, shown)
+
+        Click(client.PictureBox1, "OnDoubleClick")
+        Assert.Equal("1", RegValue("logLockKeyboard"))
+        Click(client.TextBox2)
+        shown = Answer("OK")
+        Click(client.PictureBox1, "OnDoubleClick")
+        Assert.Equal({"CashlogyClient: Keyboard Actived"}, shown)
+        Assert.Equal("0", RegValue("logLockKeyboard"))
+    End Sub
+
+    <Fact>
+    Public Sub SettingsAreStoredThenTheClientRestarts()
+        Dim client = Till()
+        client.GroupConfig.Visible = True
+        client.ip_txt.Text = "127.0.0.3"
+        client.port_txt.Text = "1001"
+        Answer("Yes")
+        ' The restart ends the program: here, in the test runner's domain, Mono refuses it.
+        Assert.Throws(Of NotSupportedException)(Sub() client.Button1.PerformClick())
+        Assert.Equal({"127.0.0.3", "1001"}, {RegValue("LogCashlogyIP"), RegValue("LogCashlogyPORT")})
+    End Sub
 End Class

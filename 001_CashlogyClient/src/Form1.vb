@@ -864,7 +864,7 @@ Public Class Form1
         End Try
     End Sub
 
-    Private Sub PictureBox1_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub PictureBox1_DoubleClick(sender As Object, e As EventArgs) Handles PictureBox1.DoubleClick
         If logLockKeyboard = "0" Then
             logLockKeyboard = "1"
         Else
@@ -912,7 +912,7 @@ Public Class Form1
                     If IsNumeric(file1Contents) Then
                         CashlogyResponse = ""
                         SaveCashlogyResponse = "*"
-                        If CDbl(file1Contents) <> 0 Then
+                        If CDbl(file1Contents) <> 0 And CDbl(file1Contents) <> CDbl("-780626") Then
 
                             PaymentStatus = "0"
                             GroupConfig.Visible = False
