@@ -7,6 +7,9 @@ dotnet build tests/Tests.vbproj -nologo -v q
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 # The runner goes beside the programs, so that their Application.StartupPath is bin/ as installed.
 cp "$packages"/xunit.runner.console/2.9.3/tools/net48/* bin/
+# Windows that a program's worker threads leave undisposed can throw in Mono's finalizer thread,
+# which would end the whole run: such exceptions are reported, not fatal.
+sed -i 's#<runtime>#<runtime><legacyUnhandledExceptionPolicy enabled="1" />#' bin/xunit.console.exe.config
 export HOME=$(mktemp -d) DISPLAY=${DISPLAY:-:99} MONO_IOMAP=all   # a new HOME: the Mono registry starts empty
 cd bin
 set +e

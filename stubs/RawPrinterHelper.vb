@@ -13,7 +13,7 @@ Public Class RawPrinterHelper
     Public Function OpenPrint(printerName As String) As Boolean
         ClosePrint()
         Try
-            job = New IO.FileStream(printerName, IO.FileMode.Append, IO.FileAccess.Write)
+            job = New IO.FileStream(printerName, IO.FileMode.Append, IO.FileAccess.Write, IO.FileShare.ReadWrite)
         Catch
             job = Nothing
         End Try

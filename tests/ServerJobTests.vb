@@ -177,4 +177,158 @@ Public Class ServerJobTests
         form.Button12.PerformClick()
         Assert.Equal({"CashlogyServer: Connection refused"}, shown)
     End Sub
+
+    ''' <summary>Sets the printer settings in PrinterSetting, opened from the Printer menu, and saves them.</summary>
+    Private Sub SetPrinter(printer As String)
+        OnNextDialog(
+            Sub(dialog)
+                Dim settings = CType(dialog, PrinterSetting)
+                settings.Printer1.Text = printer
+                settings.Shop.Text = "SHOP ONE"
+                settings.adrssTicket.Text = "1 MAIN STREET"
+                settings.OptGuichet.Checked = True
+                settings.ActiveTicket.Checked = True
+                Answer("OK")
+                settings.Button2.PerformClick()
+                settings.TestPrint.PerformClick()
+                settings.Button6.PerformClick()
+            End Sub)
+        form.PrinterToolStripMenuItem.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub PrinterSettingsAreStoredAndTheTestTicketPrinted()
+        Dim printer As String = Path.Combine(BinDir(), "printer.prn")
+        File.Delete(printer)
+        SetPrinter(printer)
+        Assert.Equal({printer, "SHOP ONE", "1", "1"}, {RegValue("logPrinter1"), RegValue("LogshopTicket"), RegValue("logActiveTicket"), RegValue("logOptGuichet")})
+        Assert.True(form.ListBox1.Visible)
+        Dim ticket As String = File.ReadAllText(printer)
+        For Each line In {"SHOP ONE", "1 MAIN STREET", "A PAYER : 10.00", "RECU : 15.00", "RENDRE : 5.00"}
+            Assert.Contains(line, ticket)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub PaymentPrintsItsTicketOnlyWithAPrinterSet()
+        Dim printer As String = Path.Combine(BinDir(), "printer.prn")
+        File.Delete(printer)
+        SetPrinter("")
+        Pay("10")
+        machine.Insert(1000)
+        WaitFor(Function() form.STATUT.Text.Contains("DISPONIBLE") And form.TextBox5.Text = "0.00")
+        Assert.False(File.Exists(printer))
+        SetPrinter(printer)
+        File.Delete(printer)
+        Pay("10")
+        machine.Insert(1200)
+        WaitFor(Function() form.STATUT.Text.Contains("DISPONIBLE") And form.TextBox5.Text = "0.00")
+        Assert.Contains("RENDRE : -2.00", File.ReadAllText(printer))
+        Assert.Contains("RECU : 12.00", File.ReadAllText(printer))
+        Assert.Contains("GUICHET 1", File.ReadAllText(printer))
+    End Sub
+
+    <Fact>
+    Public Sub CustomerDisplayShowsTheAmountsItsMediaAndIsSwitchedOffByItsLogo()
+        Environment.CurrentDirectory = BinDir()
+        File.WriteAllText("video.mp4", "")
+        Using picture As New Bitmap(4, 4)
+            picture.Save("logo.jpg", Imaging.ImageFormat.Jpeg)
+        End Using
+        Click(form.ActiverDisplay)
+        Dim display As DisplayClient = CASHLOGYSERVER.My.MyProject.Forms.DisplayClient
+        Assert.True(display.Visible)
+        Assert.Equal("1", RegValue("logdualscreen"))
+        Assert.Equal(("video.mp4", True, "logo.jpg"), (display.AxWindowsMediaPlayer1.URL, display.AxWindowsMediaPlayer1.Ctlcontrols.Playing, display.logo.ImageLocation))
+        form.TextBox2.Text = "6"
+        Pay("6")
+        WaitFor(Function() display.TOTALtxt.Text = "6.00")
+        machine.Insert(600)
+        WaitFor(Function() display.TOTALtxt.Text = "0.00")
+        display.Location = New Point(40, 30)
+        Assert.Equal({"40", "30"}, {RegValue("PoScreenClientX"), RegValue("PoScreenClientY")})
+        Click(display.PictCashlogy)
+        Assert.Equal("0", RegValue("logdualscreen"))
+        Assert.False(form.ActiverDisplay.Checked)
+        Assert.True(display.IsDisposed)
+        File.Delete("video.mp4")
+        File.Delete("logo.jpg")
+    End Sub
+
+    <Fact>
+    Public Sub CustomerDisplayLogoIsChosenAndCopiedToLogoJpg()
+        Dim chosen As String = Path.Combine(Path.GetTempPath(), "chosen.png")
+        Using picture As New Bitmap(4, 4)
+            picture.Save(chosen, Imaging.ImageFormat.Png)
+        End Using
+        Dim display As New DisplayClient()
+        display.Show()
+        Answer(chosen & "=>Open")
+        Click(display.logo)
+        Assert.Equal(File.ReadAllBytes(chosen), File.ReadAllBytes(Path.Combine(BinDir(), "logo.jpg")))
+        display.Dispose()
+        File.Delete(Path.Combine(BinDir(), "logo.jpg"))
+    End Sub
+
+    <Fact>
+    Public Sub LicenceScreenShowsThisMachineAndStoresTheKeyTyped()
+        Dim identifier As String = Nothing
+        OnNextDialog(
+            Sub(dialog)
+                Dim licence = CType(dialog, License)
+                identifier = licence.TextBox5.Text
+                licence.LicenceKey.Text = "KEY-FROM-THE-MAKER"
+                licence.Button1.PerformClick()
+            End Sub)
+        form.LicenceToolStripMenuItem.PerformClick()
+        Assert.NotEmpty(identifier)
+        Assert.Equal("KEY-FROM-THE-MAKER", RegValue("Cashlogyreg"))
+        Dim shown = Answer("OK")
+        form.AboutToolStripMenuItem.PerformClick()
+        Assert.Equal({"LOGIN"}, shown)
+    End Sub
+
+    <Fact>
+    Public Sub TillServerSettingsStoreItsSwitch()
+        OnNextDialog(
+            Sub(dialog)
+                Dim settings = CType(dialog, ServerSocket)
+                settings.CheckBox1.Checked = True
+                settings.Button1.PerformClick()
+            End Sub)
+        form.Button14.PerformClick()
+        Assert.Equal("1", RegValue("LogCashlogyServer"))
+        Assert.Equal("YES", form.Label3.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ContactHandsTheAddressToTheSystemsBrowser()
+        ' There is no browser here: the system says so.
+        Assert.Throws(Of ComponentModel.Win32Exception)(Sub() form.ContactToolStripMenuItem1.PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub UpdateDownloadsBothArchivesIntoTheFolderChosen()
+        ' The update host's name points at this machine (.ci/run sets it in /etc/hosts): serve the archives here.
+        Dim site As New Net.HttpListener()
+        site.Prefixes.Add("http://update.mitarel.eu:80/update/cashlogy/")
+        site.Start()
+        Dim serving = Task.Run(
+            Sub()
+                For served = 1 To 2
+                    Dim request = site.GetContext()
+                    Dim body As Byte() = Text.Encoding.ASCII.GetBytes("archive " & request.Request.Url.AbsolutePath)
+                    request.Response.OutputStream.Write(body, 0, body.Length)
+                    request.Response.Close()
+                Next
+            End Sub)
+        File.Delete(Path.Combine(BinDir(), "CashLogyServer.rar"))
+        File.Delete(Path.Combine(BinDir(), "CashLogyClient.rar"))
+        Answer("OK")
+        form.UpdateToolStripMenuItem.PerformClick()
+        serving.Wait(5000)
+        site.Stop()
+        Assert.Equal("archive /update/cashlogy/CashLogyServer.rar", File.ReadAllText(Path.Combine(BinDir(), "CashLogyServer.rar")))
+        Assert.Equal("archive /update/cashlogy/CashlogyClient.rar", File.ReadAllText(Path.Combine(BinDir(), "CashLogyClient.rar")))
+    End Sub
 End Class
