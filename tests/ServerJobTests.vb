@@ -235,6 +235,9 @@ Public Class ServerJobTests
         Using picture As New Bitmap(4, 4)
             picture.Save("logo.jpg", Imaging.ImageFormat.Jpeg)
         End Using
+        form.MultiScreen.Items.Add(Screen.PrimaryScreen.DeviceName)
+        form.MultiScreen.SelectedIndex = 0
+        Assert.Equal(Screen.PrimaryScreen.DeviceName, RegValue("logMultiScreen"))
         Click(form.ActiverDisplay)
         Dim display As DisplayClient = CASHLOGYSERVER.My.MyProject.Forms.DisplayClient
         Assert.True(display.Visible)

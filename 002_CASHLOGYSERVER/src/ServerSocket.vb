@@ -51,7 +51,7 @@ Public Class ServerSocket
     Public Shared MonThread As Thread
     Public Shared list As New List(Of Connection)
     ' The running Form1, the till holding the machine, and whether its cancel is under way.
-    Private Shared owner As Form1
+    Private Shared mainWindow As Form1
     Private Shared holder As Connection
     Private Shared cancelling As Boolean
 
@@ -86,7 +86,7 @@ Public Class ServerSocket
     ''' is the running window, the one the tills' payments go through.
     ''' </summary>
     Public Sub CashlogyServer()
-        owner = Form1
+        mainWindow = Form1
         server = New TcpListener(IPAddress.Any, 1000)
         server.Start()
         t = New Thread(AddressOf AcceptTills)
@@ -129,7 +129,7 @@ Public Class ServerSocket
                     AskPayment(till, line)
                 ElseIf (line = "#JJ#" Or line = "#J#") And till Is holder And Not cancelling Then
                     cancelling = True
-                    owner.BeginInvoke(New MethodInvoker(AddressOf owner.CancelPaymentClient))
+                    mainWindow.BeginInvoke(New MethodInvoker(AddressOf mainWindow.CancelPaymentClient))
                 End If
             Loop
         Catch
@@ -144,7 +144,7 @@ Public Class ServerSocket
     ''' </summary>
     Private Shared Sub AskPayment(ByVal till As Connection, ByVal amount As String)
         If till Is holder Then Exit Sub
-        If CashlogyClientBusy = "1" Or owner.END_PROCESS = False Then
+        If CashlogyClientBusy = "1" Or mainWindow.END_PROCESS = False Then
             till.Send("#ER:BUSY#" & PosConnected)
             Exit Sub
         End If
@@ -155,7 +155,7 @@ Public Class ServerSocket
         LogNetwork = ""
         cancelling = False
         holder = till
-        owner.BeginInvoke(New Action(Of String)(AddressOf owner.StartPaiementClient), amount)
+        mainWindow.BeginInvoke(New Action(Of String)(AddressOf mainWindow.StartPaiementClient), amount)
     End Sub
 
     ''' <summary>
