@@ -81,6 +81,12 @@ Module Helpers
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
+    ''' <summary>Shows a program's window as it stands once started, without running its Form1_Load.</summary>
+    Sub ShowWithoutLoad(window As Form)
+        RemoveHandler window.Load, DirectCast([Delegate].CreateDelegate(GetType(EventHandler), window, "Form1_Load"), EventHandler)
+        window.Show()
+    End Sub
+
     ''' <summary>Does what a user does in the next dialog shown on this thread.</summary>
     Sub OnNextDialog(act As Action(Of Form))
         Dim timer As New Timer With {.Interval = 100}

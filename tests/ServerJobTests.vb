@@ -28,8 +28,7 @@ Public Class ServerJobTests
     Friend Shared Function Started() As Form1
         CASHLOGYSERVER.My.MyProject.Forms.Form1 = Nothing
         Dim window As Form1 = CASHLOGYSERVER.My.MyProject.Forms.Form1
-        RemoveHandler window.Load, DirectCast([Delegate].CreateDelegate(GetType(EventHandler), window, "Form1_Load"), EventHandler)
-        window.Show()
+        ShowWithoutLoad(window)
         window.ListBox1.SelectedIndex = 0
         window.Button1.PerformClick()
         WaitFor(Function() window.STATUT.Text.Contains("DISPONIBLE"))

@@ -131,8 +131,7 @@ Public Class EndingTests
                 IO.File.WriteAllText(IO.Path.Combine(BinDir(), "amount.txt"), "5")
                 CashlogyClient.My.MyProject.Forms.Form1 = Nothing
                 Dim client As CashlogyClient.Form1 = CashlogyClient.My.MyProject.Forms.Form1
-                RemoveHandler client.Load, DirectCast([Delegate].CreateDelegate(GetType(EventHandler), client, "Form1_Load"), EventHandler)
-                client.Show()
+                ShowWithoutLoad(client)
                 Dim shown = Answer("Yes")
                 client.BTclose.PerformClick()
                 Assert.Equal({"CASHLOGY SERVER: CONFIRMATION CLOSE ?"}, shown)
