@@ -11,6 +11,8 @@ cp "$packages"/xunit.runner.console/2.9.3/tools/net48/* bin/
 # which would end the whole run: such exceptions are reported, not fatal.
 sed -i 's#<runtime>#<runtime><legacyUnhandledExceptionPolicy enabled="1" />#' bin/xunit.console.exe.config
 export HOME=$(mktemp -d) DISPLAY=${DISPLAY:-:99} MONO_IOMAP=all   # a new HOME: the Mono registry starts empty
+# The programs are written for a decimal-comma number format, as at their tills: amounts read 12,50.
+export LANG=fr_BE.UTF-8
 cd bin
 set +e
 mono xunit.console.exe Tests.dll -noshadow 2>&1 | tee ../test.log

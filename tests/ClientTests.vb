@@ -1,4 +1,3 @@
-Imports System.Globalization
 Imports System.IO
 Imports CashlogyClient
 Imports Xunit
@@ -7,16 +6,10 @@ Imports Xunit
 Public Class ClientTests
     <Fact>
     Public Sub RoundingGoesToZeroOrFiveInTheLastDigitAndUpPastSeven()
-        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New CultureInfo("fr-BE")
-        Try
-            Using client As New Form1()
-                For Each pair In {({"12,40", "12,4"}), ({"12,42", "12,4"}), ({"12,43", "12,45"}), ({"12,47", "12,45"}), ({"12,48", "12,5"}), ({"12,99", "13"})}
-                    Assert.Equal(CDbl(pair(1)), CDbl(client.ajout_arrondi(pair(0))))
-                Next
-            End Using
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = culture
-        End Try
+        Using client As New Form1()
+            For Each pair In {({"12,40", "12,4"}), ({"12,42", "12,4"}), ({"12,43", "12,45"}), ({"12,47", "12,45"}), ({"12,48", "12,5"}), ({"12,99", "13"})}
+                Assert.Equal(CDbl(pair(1)), CDbl(client.ajout_arrondi(pair(0))))
+            Next
+        End Using
     End Sub
 End Class

@@ -43,18 +43,18 @@ Public Class ServerJobTests
 
     <Fact>
     Public Sub LocalPaymentTakesTheMoneyAndPaysOutTheChange()
-        Pay("10")
+        Pay("12,50")
         WaitFor(Function() machine.Saw("#Q# -> #0#0#"))
         machine.Insert(1500)
-        WaitFor(Function() machine.Saw("#P#500#0#0#0# -> #0#500#"))
-        WaitFor(Function() form.STATUT.Text.Contains("DISPONIBLE") And form.TextBox5.Text = "0.00")
-        Assert.Equal({"0.00", "0.00"}, {form.TextBox6.Text, form.TextBox7.Text})
+        WaitFor(Function() machine.Saw("#P#250#0#0#0# -> #0#250#"))
+        WaitFor(Function() form.STATUT.Text.Contains("DISPONIBLE") And form.TextBox5.Text = "0,00")
+        Assert.Equal({"0,00", "0,00"}, {form.TextBox6.Text, form.TextBox7.Text})
     End Sub
 
     <Fact>
     Public Sub ExpressSaleHandsButton12OverToButton5()
         Click(form.ModeExpress)
-        form.TextBox2.Text = "12.5"
+        form.TextBox2.Text = "12,50"
         Dim inserting = Task.Run(Sub()
                                      While Not machine.Saw("express sale: insert 1250")
                                          Threading.Thread.Sleep(50)
@@ -72,7 +72,7 @@ Public Class ServerJobTests
     Public Sub CancelPaysBackWhatWasTaken()
         Pay("10")
         machine.Insert(300)
-        WaitFor(Function() form.TextBox6.Text = "3.00")
+        WaitFor(Function() form.TextBox6.Text = "3,00")
         Dim shown = Answer("Yes")
         form.Button11.PerformClick()
         Assert.Equal({"CASHLOGY SERVER: CONFIRMATION ?"}, shown)
@@ -81,14 +81,14 @@ Public Class ServerJobTests
 
         Pay("8")
         machine.Insert(200)
-        WaitFor(Function() form.TextBox6.Text = "2.00")
+        WaitFor(Function() form.TextBox6.Text = "2,00")
         form.StopForcePaiementToolStripMenuItem.PerformClick()
         Assert.True(machine.Saw("#P#200#0#0#0# -> #0#200#"))
     End Sub
 
     <Fact>
     Public Sub ManualRefundAfterConfirmationAndLogin()
-        form.TextBox2.Text = "4.5"
+        form.TextBox2.Text = "4,50"
         Dim shown = Answer("Yes", "OK")
         form.Button10.PerformClick()
         Assert.Equal({"CASHLOGY SERVER: CONFIRMATION ?", "LOGIN"}, shown)
@@ -126,11 +126,11 @@ Public Class ServerJobTests
     <Fact>
     Public Sub AmountFileStartsAPayment()
         Click(form.ScanFileAuto)
-        File.WriteAllText(Path.Combine(BinDir(), "amount.txt"), "7.5")
+        File.WriteAllText(Path.Combine(BinDir(), "amount.txt"), "7,50")
         WaitFor(Function() machine.Saw("#B#0#0#0#"))
-        Assert.Equal("0.00", File.ReadAllText(Path.Combine(BinDir(), "amount.txt")))
+        Assert.Equal("0,00", File.ReadAllText(Path.Combine(BinDir(), "amount.txt")))
         machine.Insert(750)
-        WaitFor(Function() form.STATUT.Text.Contains("DISPONIBLE") And form.TextBox5.Text = "0.00")
+        WaitFor(Function() form.STATUT.Text.Contains("DISPONIBLE") And form.TextBox5.Text = "0,00")
     End Sub
 
     <Fact>
@@ -203,7 +203,7 @@ Public Class ServerJobTests
         Assert.Equal({printer, "SHOP ONE", "1", "1"}, {RegValue("logPrinter1"), RegValue("LogshopTicket"), RegValue("logActiveTicket"), RegValue("logOptGuichet")})
         Assert.True(form.ListBox1.Visible)
         Dim ticket As String = File.ReadAllText(printer)
-        For Each line In {"SHOP ONE", "1 MAIN STREET", "A PAYER : 10.00", "RECU : 15.00", "RENDRE : 5.00"}
+        For Each line In {"SHOP ONE", "1 MAIN STREET", "A PAYER : 10,00", "RECU : 15,00", "RENDRE : 5,00"}
             Assert.Contains(line, ticket)
         Next
     End Sub
@@ -215,15 +215,15 @@ Public Class ServerJobTests
         SetPrinter("")
         Pay("10")
         machine.Insert(1000)
-        WaitFor(Function() form.STATUT.Text.Contains("DISPONIBLE") And form.TextBox5.Text = "0.00")
+        WaitFor(Function() form.STATUT.Text.Contains("DISPONIBLE") And form.TextBox5.Text = "0,00")
         Assert.False(File.Exists(printer))
         SetPrinter(printer)
         File.Delete(printer)
         Pay("10")
         machine.Insert(1200)
-        WaitFor(Function() form.STATUT.Text.Contains("DISPONIBLE") And form.TextBox5.Text = "0.00")
-        Assert.Contains("RENDRE : -2.00", File.ReadAllText(printer))
-        Assert.Contains("RECU : 12.00", File.ReadAllText(printer))
+        WaitFor(Function() form.STATUT.Text.Contains("DISPONIBLE") And form.TextBox5.Text = "0,00")
+        Assert.Contains("RENDRE : -2,00", File.ReadAllText(printer))
+        Assert.Contains("RECU : 12,00", File.ReadAllText(printer))
         Assert.Contains("GUICHET 1", File.ReadAllText(printer))
     End Sub
 
@@ -244,9 +244,9 @@ Public Class ServerJobTests
         Assert.Equal(("video.mp4", True, "logo.jpg"), (display.AxWindowsMediaPlayer1.URL, display.AxWindowsMediaPlayer1.Ctlcontrols.Playing, display.logo.ImageLocation))
         form.TextBox2.Text = "6"
         Pay("6")
-        WaitFor(Function() display.TOTALtxt.Text = "6.00")
+        WaitFor(Function() display.TOTALtxt.Text = "6,00")
         machine.Insert(600)
-        WaitFor(Function() display.TOTALtxt.Text = "0.00")
+        WaitFor(Function() display.TOTALtxt.Text = "0,00")
         display.Location = New Point(40, 30)
         Assert.Equal({"40", "30"}, {RegValue("PoScreenClientX"), RegValue("PoScreenClientY")})
         Click(display.PictCashlogy)

@@ -97,7 +97,7 @@ Public Class TillTests
         client.BtSTART.PerformClick()
         WaitFor(Function() machine.Saw("#B#0#0#0#"))
         machine.Insert(300)
-        WaitFor(Function() server.TextBox6.Text = "3.00")
+        WaitFor(Function() server.TextBox6.Text = "3,00")
         Answer("Yes")
         client.BtSTOP.PerformClick()
         WaitFor(Function() machine.Saw("#P#300#0#0#0# -> #0#300#"))
