@@ -53,11 +53,13 @@ Public Class TillTests
     <Fact>
     Public Sub TillPaymentEndsPaidWithTheChangePaidOut()
         Dim client = Till()
-        client.TextBox2.Text = "10"
+        client.TextBox2.Text = "12,50"
         client.BtSTART.PerformClick()
         WaitFor(Function() machine.Saw("#B#0#0#0#") And ServerSocket.PosConnected = Environment.MachineName)
+        ' The window's status refresh, every 500 ms, ticks before the machine is first polled.
+        Click(server.Timer1, "OnTick")
         machine.Insert(1500)
-        WaitFor(Function() machine.Saw("#P#500#0#0#0# -> #0#500#"))
+        WaitFor(Function() machine.Saw("#P#250#0#0#0# -> #0#250#"))
         WaitFor(Function() client.END_PROCESS And ServerSocket.CashlogyClientBusy = "0")
         Assert.Equal("1", RegValue("PaymentStatus"))
     End Sub
@@ -65,9 +67,9 @@ Public Class TillTests
     <Fact>
     Public Sub NegativeAmountFromATillIsPaidOut()
         Dim client = Till()
-        client.TextBox2.Text = "-5"
+        client.TextBox2.Text = "-3,00"
         client.BtSTART.PerformClick()
-        WaitFor(Function() machine.Saw("#P#500#0#0#0# -> #0#500#"))
+        WaitFor(Function() machine.Saw("#P#300#0#0#0# -> #0#300#"))
         WaitFor(Function() client.END_PROCESS)
         Assert.Equal("1", RegValue("PaymentStatus"))
     End Sub
@@ -88,6 +90,24 @@ Public Class TillTests
             machine.Insert(1000)
             WaitFor(Function() ServerSocket.CashlogyClientBusy = "0")
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub TillToldBusyIsFreeOnceTheServersPaymentHasEnded()
+        Dim client = Till()
+        server.TextBox2.Text = "5"
+        server.Button12.PerformClick()
+        WaitFor(Function() machine.Saw("#B#0#0#0#"))
+        client.TextBox2.Text = "10"
+        client.BtSTART.PerformClick()
+        WaitFor(Function() client.STATUT.Text.Contains("OCCUPER") And client.posBusy.Text = "CASHLOGY SERVER")
+        machine.Insert(500)
+        WaitFor(Function() client.STATUT.Text.Contains("DISPONIBLE"))
+        client.TextBox2.Text = "10"
+        client.BtSTART.PerformClick()
+        WaitFor(Function() machine.Count("#B#0#0#0#") = 2)
+        machine.Insert(1000)
+        WaitFor(Function() ServerSocket.CashlogyClientBusy = "0")
     End Sub
 
     <Fact>

@@ -155,17 +155,26 @@ Public Class ServerSocket
         LogNetwork = ""
         cancelling = False
         holder = till
+        ' The window's status refresh shows, and its polling reads, the amount due from these values.
+        mainWindow.setProgress(amount, "0", amount, "UpdateForm1")
         mainWindow.BeginInvoke(New Action(Of String)(AddressOf mainWindow.StartPaiementClient), amount)
     End Sub
 
     ''' <summary>
     ''' Sends the holder each new reply of the machine, "#JJ#" when the server cancels its payment, and
-    ''' "#J#" when the payment has ended; the machine is then free again.
+    ''' "#J#" when the payment has ended; the machine is then free again. When the window ends a
+    ''' payment, "#J#" goes to every till, so that those told it was busy are free again.
     ''' </summary>
     Private Shared Sub RelayToHolder()
         Dim sent As String = ""
         Do
             Thread.Sleep(100)
+            If LogNetwork = "#J#" Then
+                For Each connected In list.ToArray()
+                    connected.Send("#J#")
+                Next
+                LogNetwork = ""
+            End If
             Dim till As Connection = holder
             If till Is Nothing Then Continue Do
             ' The machine's replies are read into a large buffer: the NULs after them are dropped.
