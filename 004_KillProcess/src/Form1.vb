@@ -31,10 +31,10 @@ Public Class Form1
         ' The comparison is in lower case, so the stored name may be in any case. MyName is read
         ' from the registry again on each test.
         If MyName.ToLower = "restoconcept" Then
-            Try : Process.Start(Application.StartupPath + "\\restoconcept.exe") : Catch : End Try
+            Try : Process.Start(Application.StartupPath + "\\restoconcept.exe") : Catch ex As Exception : MsgBox(ex.Message) : End Try
         End If
         If MyName.ToLower = "retailconcept" Then
-            Try : Process.Start(Application.StartupPath + "\\retailconcept.exe") : Catch : End Try
+            Try : Process.Start(Application.StartupPath + "\\retailconcept.exe") : Catch ex As Exception : MsgBox(ex.Message) : End Try
         End If
     End Sub
     Friend Property MyName As String
@@ -134,33 +134,34 @@ Public Class Form1
         Dim cashlogyClient As Process()
         Dim cashlogyServer As Process()
         Dim pracprocess As Process
+        Dim failures As String = ""
         myResult = MessageBox.Show("CONFIRMATION ?", "MitaRel", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If myResult = DialogResult.No Then Exit Sub
         ' The status values are written before the kills, so they are recorded even if every kill
-        ' fails silently.
+        ' fails.
         PaymentStatus = "-1"
         BusyStatus = "0"
 
         chashDro = Process.GetProcessesByName("CashDro")
         chashDro = Process.GetProcessesByName("CashDro")
         For Each pracprocess In chashDro
-            Try : pracprocess.Kill() : pracprocess.Close() : Catch : End Try
+            Try : pracprocess.Kill() : pracprocess.Close() : Catch ex As Exception : failures &= ex.Message & vbNewLine : End Try
         Next
 
         cashlogyClient = Process.GetProcessesByName("CashlogyClient")
         cashlogyClient = Process.GetProcessesByName("CashlogyClient")
         For Each pracprocess In cashlogyClient
-            Try : pracprocess.Kill() : pracprocess.Close() : Catch : End Try
+            Try : pracprocess.Kill() : pracprocess.Close() : Catch ex As Exception : failures &= ex.Message & vbNewLine : End Try
         Next
         cashlogyServer = Process.GetProcessesByName("CashlogyServer")
         cashlogyServer = Process.GetProcessesByName("CashlogyServer")
         For Each pracprocess In cashlogyServer
-            Try : pracprocess.Kill() : pracprocess.Close() : Catch : End Try
+            Try : pracprocess.Kill() : pracprocess.Close() : Catch ex As Exception : failures &= ex.Message & vbNewLine : End Try
         Next
         ' This is written only after all three kill loops finish. The getter returns "0" when the
         ' value is absent.
         logForceReboot = "1" 'Create Command For restart by force 
-        MsgBox("OPERATION SUCCESS")
+        If failures = "" Then MsgBox("OPERATION SUCCESS") Else MsgBox(failures, MsgBoxStyle.Critical)
 
 
 
