@@ -88,8 +88,11 @@ Public Class ServerJobTests
 
     <Fact>
     Public Sub ManualRefundAfterConfirmationAndLogin()
+        Dim shown = Answer("Yes", "OK", "OK")
+        form.Button10.PerformClick()
+        Assert.Equal({"CASHLOGY SERVER: CONFIRMATION ?", "LOGIN", "CASHLOGY SERVER: ERROR TOTAL : "}, shown)
         form.TextBox2.Text = "4,50"
-        Dim shown = Answer("Yes", "OK")
+        shown = Answer("Yes", "OK")
         form.Button10.PerformClick()
         Assert.Equal({"CASHLOGY SERVER: CONFIRMATION ?", "LOGIN"}, shown)
         Assert.True(machine.Saw("#P#450#0#0#0# -> #0#450#"))
@@ -99,7 +102,7 @@ Public Class ServerJobTests
     Public Sub BackOfficeAfterLogin()
         Answer("OK")
         form.Button8.PerformClick()
-        Assert.True(machine.Saw("#G#1#1#1#1#1#1#1#1#1#1#1#l#1#1# -> #0#"))
+        Assert.True(machine.Saw("#G#1#1#1#1#1#1#1#1#1#1#1#1#1#1# -> #0#"))
         Assert.StartsWith("#0#", form.ResponsePay.Text)
     End Sub
 
@@ -169,12 +172,57 @@ Public Class ServerJobTests
     End Sub
 
     <Fact>
+    Public Sub ConnectionGoesToTheMachineAddressStored()
+        Using again As New Form1()
+            again.CashlogyPORT = "8093"
+            ShowWithoutLoad(again)
+            again.port_txt.Text = again.CashlogyPORT
+            Dim shown = Answer("OK")
+            Click(again.Button1)
+            Assert.Equal({"CashlogyServer: Connection refused"}, shown)
+            Assert.Equal({"127.0.0.1", "8093"}, {RegValue("CashlogyIP"), RegValue("CashlogyPORT")})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PaymentWithTheMachineStoppedShowsTheConnectionError()
         machine.Dispose()
         form.TextBox2.Text = "5"
         Dim shown = Answer("OK")
         form.Button12.PerformClick()
         Assert.Equal({"CashlogyServer: Connection refused"}, shown)
+        ' The machine is free again after each failure: the express sale, the manual refund and
+        ' another payment try it in turn.
+        shown = Answer("OK", "Yes", "OK", "OK", "OK")
+        For Each button In {form.Button5, form.Button10, form.Button12}
+            form.TextBox2.Text = "5"
+            button.PerformClick()
+        Next
+        Assert.Equal({"CashlogyServer: Connection refused", "CASHLOGY SERVER: CONFIRMATION ?", "LOGIN", "CashlogyServer: Connection refused", "CashlogyServer: Connection refused"}, shown)
+        Assert.False(Application.OpenForms.OfType(Of ProcessWaiting).Any())
+    End Sub
+
+    <Fact>
+    Public Sub PaymentWhoseMachineStopsEndsWithThePollsError()
+        Pay("10")
+        WaitFor(Function() machine.Saw("#Q# -> #0#0#"))
+        machine.Dispose()
+        Dim shown = Answer("OK")
+        WaitFor(Function() shown.Count = 1)
+        Assert.StartsWith("CheckCashLogy: Connection refused", shown.Single())
+        WaitFor(Function() form.STATUT.Text.Contains("DISPONIBLE"))
+    End Sub
+
+    <Fact>
+    Public Sub WaitingWindowIsPaintedOnlyWhenShown()
+        Dim waiting As New ProcessWaiting()
+        Dim paints As Integer
+        AddHandler waiting.Paint, Sub() paints += 1
+        waiting.Show()
+        Dim second As Date = Now.AddSeconds(1)
+        WaitFor(Function() Now > second)
+        waiting.Close()
+        Assert.InRange(paints, 1, 5)
     End Sub
 
     ''' <summary>Sets the printer settings in PrinterSetting, opened from the Printer menu, and saves them.</summary>
@@ -206,6 +254,20 @@ Public Class ServerJobTests
         For Each line In {"SHOP ONE", "1 MAIN STREET", "A PAYER : 10,00", "RECU : 15,00", "RENDRE : 5,00"}
             Assert.Contains(line, ticket)
         Next
+        ' Switched off, the ticket stays off when the settings are opened again and saved as they stand.
+        For Each untouched In {False, True}
+            CASHLOGYSERVER.My.MyProject.Forms.PrinterSetting = Nothing
+            OnNextDialog(
+                Sub(dialog)
+                    Dim settings = CType(dialog, PrinterSetting)
+                    If Not untouched Then settings.ActiveTicket.Checked = False
+                    Answer("OK")
+                    settings.Button2.PerformClick()
+                    settings.Button6.PerformClick()
+                End Sub)
+            form.PrinterToolStripMenuItem.PerformClick()
+        Next
+        Assert.Equal("0", RegValue("logActiveTicket"))
     End Sub
 
     <Fact>
@@ -241,7 +303,7 @@ Public Class ServerJobTests
         Dim display As DisplayClient = CASHLOGYSERVER.My.MyProject.Forms.DisplayClient
         Assert.True(display.Visible)
         Assert.Equal("1", RegValue("logdualscreen"))
-        Assert.Equal(("video.mp4", True, "logo.jpg"), (display.AxWindowsMediaPlayer1.URL, display.AxWindowsMediaPlayer1.Ctlcontrols.Playing, display.logo.ImageLocation))
+        Assert.Equal(("video.mp4", True, Path.Combine(BinDir(), "logo.jpg")), (display.AxWindowsMediaPlayer1.URL, display.AxWindowsMediaPlayer1.Ctlcontrols.Playing, display.logo.ImageLocation))
         form.TextBox2.Text = "6"
         Pay("6")
         WaitFor(Function() display.TOTALtxt.Text = "6,00")

@@ -127,6 +127,22 @@ Public Class TillTests
     End Sub
 
     <Fact>
+    Public Sub TillPaymentWithTheMachineStoppedShowsTheErrorAndItsStopFreesTheMachine()
+        machine.Dispose()
+        Dim client = Till()
+        client.TextBox2.Text = "5"
+        Dim shown = Answer("OK")
+        client.BtSTART.PerformClick()
+        WaitFor(Function() shown.Count = 1)
+        Assert.Equal({"CashlogyServer: Connection refused"}, shown)
+        Assert.True(server.END_PROCESS)
+        Answer("Yes")
+        client.BtSTOP.PerformClick()
+        WaitFor(Function() client.END_PROCESS And ServerSocket.CashlogyClientBusy = "0")
+        Assert.False(Application.OpenForms.OfType(Of ProcessWaiting).Any())
+    End Sub
+
+    <Fact>
     Public Sub TillPastMaxConnexionIsRefused()
         ServerSocket.MaxConnexion = "1"
         Using first = OtherTill("TILL-A"), second As New TcpClient("127.0.0.1", 1000)

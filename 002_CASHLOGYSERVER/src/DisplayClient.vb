@@ -19,9 +19,9 @@ Public Class DisplayClient
                 If Screen.AllScreens.Length > 1 Then
                     For Each scr As Screen In Screen.AllScreens
                         If Form1.logMultiScreen = scr.DeviceName Then
-                            ' Only X comes from the chosen screen and Y is always 0. If no device
-                            ' name matches, the form keeps its designer location.
-                            Me.Location = New Point(scr.WorkingArea.Location.X, 0)
+                            ' The form goes to the chosen screen's corner. If no device name
+                            ' matches, the form keeps its designer location.
+                            Me.Location = New Point(scr.WorkingArea.Location.X, scr.WorkingArea.Location.Y)
                             Exit For
                         End If
                     Next
@@ -50,8 +50,8 @@ Public Class DisplayClient
             End If
 
             ''afficher un logo si il existe logo.jpg
-            If System.IO.File.Exists("logo.jpg") Then
-                logo.ImageLocation = "logo.jpg"
+            If System.IO.File.Exists(System.IO.Path.Combine(Application.StartupPath, "logo.jpg")) Then
+                logo.ImageLocation = System.IO.Path.Combine(Application.StartupPath, "logo.jpg")
                 ' Clearing the designer background keeps the old logo from showing behind the
                 ' loaded file.
                 logo.BackgroundImage = Nothing
@@ -98,7 +98,7 @@ Public Class DisplayClient
     Private Sub logo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles logo.Click
         Dim openFile As New OpenFileDialog()
         openFile.RestoreDirectory = True
-        openFile.Filter = "All Files (*.*)|*.*|Jpeg Files (*.jpeg)|*.jpg|Bmp Files (*.bmp)|*.bmp"
+        openFile.Filter = "All Files (*.*)|*.*|Jpeg Files (*.jpeg)|*.jpg;*.jpeg|Bmp Files (*.bmp)|*.bmp"
         openFile.FilterIndex = 1
         openFile.Multiselect = False
         Dim fic As String = ""
@@ -118,11 +118,14 @@ Public Class DisplayClient
 
             End If
         End If
+        openFile.Dispose()
     End Sub
 
     Private Sub DisplayClient_Move(sender As Object, e As System.EventArgs) Handles MyBase.Move
         Me.Text = "" & Me.Location.X & " " & Me.Location.Y
-        ' Move fires on every position change, so each step writes to the registry.
+        ' Move fires on every position change, so each step writes to the registry; a minimized
+        ' window's place is off screen and is not kept.
+        If Me.WindowState = FormWindowState.Minimized Then Exit Sub
         Me.PoScreenClientX = Me.Location.X
         Me.PoScreenClientY = Me.Location.Y
     End Sub
@@ -133,6 +136,7 @@ Public Class DisplayClient
 
     Private Sub DisplayClient_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         AxWindowsMediaPlayer1.Ctlcontrols.stop()
+        If Me.WindowState = FormWindowState.Minimized Then Exit Sub
         Me.PoScreenClientX = Me.Location.X
         Me.PoScreenClientY = Me.Location.Y
     End Sub

@@ -198,8 +198,7 @@ Partial Public Class Form1
 
             Dim adresse_cash_Stacker_Recycleur As Integer = 0
             ' Replace works on the whole string and is case-sensitive, so the uppercase command
-            ' letter C survives, but any lowercase letter d to k inside an earlier inserted value
-            ' (machine name, LogCashlogyX) is replaced too.
+            ' letter C survives; a letter inside an inserted value would be replaced too.
             Texte = "#C#a#b#c#d#e#f#g#h#i#j#k#"
 
             ' Both branches close DisplayClient. Only field d and logdualscreen differ.
@@ -216,19 +215,19 @@ Partial Public Class Form1
                 End If
             End If
 
-            ' The letters are filled in order a to k, so each value only meets the replacements
-            ' that come after it.
+            ' Each value only meets the replacements that come after it, so the operator text and
+            ' the machine name, which may hold letters, go in last.
             Texte = Texte.Replace("a", Dates_S)
-            Texte = Texte.Replace("b", Environment.MachineName)
             Texte = Texte.Replace("c", montant)
             Texte = Texte.Replace("d", adresse_cash_Stacker_Recycleur)
-            Texte = Texte.Replace("e", LogCashlogyX)
             Texte = Texte.Replace("f", 0)
             Texte = Texte.Replace("g", 0)
             Texte = Texte.Replace("h", 0)
             Texte = Texte.Replace("i", 1)
             Texte = Texte.Replace("j", 1)
             Texte = Texte.Replace("k", 0)
+            Texte = Texte.Replace("e", LogCashlogyX)
+            Texte = Texte.Replace("b", Environment.MachineName)
 
 
             ' PROCESS EN COURS 
@@ -290,9 +289,10 @@ Partial Public Class Form1
             ' PROCESS EN COURS 
 
         Catch ex As Exception
-            ' This runs on a connect, read or parse failure. END_PROCESS stays False and STATUT
-            ' stays OCCUPER, so the check above refuses every later payment.
+            ' This runs on a connect, read or parse failure: the machine is released for the next
+            ' payment.
             clientSocket_paiement.Close()
+            END_PROCESS = True
             MsgBox(ex.Message)
         End Try
 
@@ -464,6 +464,7 @@ Partial Public Class Form1
         BackOffice_Adresse = BackOffice_Adresse.Replace("i", 1)
         BackOffice_Adresse = BackOffice_Adresse.Replace("j", 1)
         BackOffice_Adresse = BackOffice_Adresse.Replace("k", 1)
+        BackOffice_Adresse = BackOffice_Adresse.Replace("l", 1)
         BackOffice_Adresse = BackOffice_Adresse.Replace("m", 1)
         BackOffice_Adresse = BackOffice_Adresse.Replace("n", 1)
         Try
@@ -484,6 +485,7 @@ Partial Public Class Form1
             ResponsePay.Text = Response_Srv
 
         Catch ex As Exception
+            clientSocket_BackOffice.Close()
             MsgBox(ex.Message)
         End Try
 
@@ -512,8 +514,8 @@ Partial Public Class Form1
             STATUT.BackColor = Color.Maroon
             STATUT.Refresh()
             Me.Invalidate()
-            ' Busy and END_PROCESS are reset only after a reply has been read. A connect or read
-            ' failure leaves both set and ProcessWaiting open.
+            ' Busy and END_PROCESS are reset once a reply has been read, or by a connect or read
+            ' failure.
             Busy = True
 
 
@@ -571,6 +573,9 @@ Partial Public Class Form1
 
         Catch ex As Exception
             clientSocket_paiement.Close()
+            ProcessWaiting.Close()
+            END_PROCESS = True
+            Busy = False
             MsgBox(ex.Message)
         End Try
 
@@ -578,8 +583,8 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' A quiet payout: no Busy flag, no waiting window, and failures are ignored. END_PROCESS stays
-    ''' False if the exchange throws.
+    ''' A quiet payout: no Busy flag and no waiting window. A failure frees the machine again and
+    ''' is shown.
     ''' </summary>
     Public Sub Rembourser_Force(ARENDRE As String)
 
@@ -629,6 +634,9 @@ Partial Public Class Form1
 
         Catch ex As Exception
             clientSocket_paiement.Close()
+            END_PROCESS = True
+            STATUT.Text = "DISPONIBLE"
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -646,7 +654,7 @@ Partial Public Class Form1
 
 
             Texte = "#J#"
-            Dim clientSocket_paiement As New System.Net.Sockets.TcpClient()
+            Dim clientSocket_paiement As System.Net.Sockets.TcpClient
             clientSocket_paiement = New TcpClient()
             clientSocket_paiement.Connect(ip_txt.Text, CInt(port_txt.Text))
             Dim serverStream_paiement As NetworkStream = clientSocket_paiement.GetStream()
@@ -658,6 +666,7 @@ Partial Public Class Form1
             Dim inStream_paiement As Byte() = New Byte(65536) {}
             serverStream_paiement.Read(inStream_paiement, 0, inStream_paiement.Length)
             Dim Response_Srv As String = System.Text.Encoding.ASCII.GetString(inStream_paiement)
+            clientSocket_paiement.Close()
             Dim Tableau() As String
             Tableau = Split(Response_Srv, "#")
 
@@ -687,6 +696,9 @@ Partial Public Class Form1
 
             Thread.Sleep(500)
         Catch ex As Exception
+            ' Without the amount received, the change is not known: nothing is paid out.
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
         ' REMBOURSEMENT SUCCESS PROCESSUS 
         Dim montant_rendre As String
@@ -746,7 +758,6 @@ Partial Public Class Form1
                 End If
             End If
             clientSocket_paiement.Close()
-            ' This is reached only when nothing above threw. On failure END_PROCESS stays False.
             END_PROCESS = True
 
 
@@ -756,6 +767,8 @@ Partial Public Class Form1
 
 
         Catch ex As Exception
+            END_PROCESS = True
+            MsgBox(ex.Message)
         End Try
         ' REMBOURSEMENT SUCCESS PROCESSUS 
 

@@ -33,6 +33,7 @@ Partial Public Class Form1
         If LoginPSW.Acces <> True Then Exit Sub
         ' Access is reset so every refund asks for the password again.
         LoginPSW.Acces = False
+        If IsNumeric(TextBox2.Text) = False Then MsgBox("ERROR TOTAL : " & TextBox2.Text, vbCritical, "CASHLOGY SERVER") : Exit Sub
         ' The local busy flag is raised only when no remote client holds the machine.
         If ServerSocket.CashlogyClientBusy = "0" Then CashlogyLocalBusy = "True"
         ARENDRE = CDbl(TextBox2.Text)
@@ -192,10 +193,10 @@ Partial Public Class Form1
             AutoClick_OK = "0"
             Thread.Sleep(500)
             ServerSocket.LogNetwork = "#ER:BUSY#"
-            Dim clientSocket As New System.Net.Sockets.TcpClient()
+            Dim clientSocket As System.Net.Sockets.TcpClient
             clientSocket = New System.Net.Sockets.TcpClient()
-            clientSocket.Connect(ip_txt.Text, CInt(port_txt.Text))
             Try
+                clientSocket.Connect(ip_txt.Text, CInt(port_txt.Text))
                 Dim message As String = "#Q#"
 
                 Dim serverStream As NetworkStream = clientSocket.GetStream()
@@ -267,6 +268,7 @@ Partial Public Class Form1
                 ' payment is no longer watched.
                 END_PROCESS = True
                 MsgBox(e.Message & Chr(13) & "Socket=" & clientSocket.Connected & Chr(13) & "IP=" & ip_txt.Text & ":" & port_txt.Text, MsgBoxStyle.OkOnly, "CheckCashLogy")
+                clientSocket.Close()
             End Try
         End While
         ' Runs once the loop ends, clearing the amounts and reporting "#J#" to ServerSocket.
@@ -339,7 +341,7 @@ Partial Public Class Form1
                 If System.Windows.Forms.Screen.AllScreens.Length > 1 Then
                     For Each scrn As Screen In System.Windows.Forms.Screen.AllScreens
                         If logMultiScreen = scrn.DeviceName Then
-                            DisplayClient.Location = New Point(scrn.WorkingArea.Location.X + 100, 0)
+                            DisplayClient.Location = New Point(scrn.WorkingArea.Location.X + 100, scrn.WorkingArea.Location.Y)
                         End If
                     Next
                 End If
@@ -373,6 +375,7 @@ Partial Public Class Form1
 
         Catch ex As Exception
             clientSocket_paiement.Close()
+            END_PROCESS = True
             MsgBox(ex.Message)
         End Try
         TextBox2.Text = ""

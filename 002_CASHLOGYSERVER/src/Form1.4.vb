@@ -198,7 +198,7 @@ Partial Public Class Form1
                     Dim ofd As Screen
                     For Each ofd In Screen.AllScreens
                         If logMultiScreen = ofd.DeviceName Then
-                            DisplayClient.Location = New Point(CInt(ofd.WorkingArea.Location.X + 100), 0)
+                            DisplayClient.Location = New Point(CInt(ofd.WorkingArea.Location.X + 100), ofd.WorkingArea.Location.Y)
                         End If
                     Next
                 End If
@@ -349,6 +349,7 @@ Partial Public Class Form1
             MonThread.Start()
         Catch ex As Exception
             If clientSocket_paiement IsNot Nothing Then clientSocket_paiement.Close()
+            END_PROCESS = True
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -368,14 +369,14 @@ Partial Public Class Form1
 
         Dim MyString As String
         MyString = "#J#"
-        Dim clientSocket As New System.Net.Sockets.TcpClient()
+        Dim clientSocket As System.Net.Sockets.TcpClient
         clientSocket = New TcpClient()
 
-        clientSocket.Connect(ip_txt.Text, port_txt.Text)
         Dim serverStream As NetworkStream
         Dim inStream As Byte()
         Dim outStream As Byte()
         Try
+            clientSocket.Connect(ip_txt.Text, port_txt.Text)
             serverStream = clientSocket.GetStream()
 
             outStream = System.Text.Encoding.ASCII.GetBytes(MyString)

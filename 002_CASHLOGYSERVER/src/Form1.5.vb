@@ -19,12 +19,12 @@ Partial Public Class Form1
 
             AutoClick_OK = "0"
 
-            Dim CashlogyTcpClient As New TcpClient
+            Dim CashlogyTcpClient As TcpClient
             CashlogyTcpClient = New TcpClient
-            CashlogyTcpClient.Connect(ip_txt.Text, port_txt.Text)
             System.Threading.Thread.Sleep(500)
 
             Try
+                CashlogyTcpClient.Connect(ip_txt.Text, port_txt.Text)
                 Dim msg As String = "#Q#"
                 Dim serverStream As NetworkStream = CashlogyTcpClient.GetStream()
                 Dim bsend As Byte() = ASCIIEncoding.ASCII.GetBytes(msg)
@@ -82,7 +82,7 @@ Partial Public Class Form1
                     CashlogyTcpClient.Close()
                 End If
             Catch
-
+                CashlogyTcpClient.Close()
             End Try
         Loop
 

@@ -187,7 +187,7 @@ Partial Public Class Form1
                 If Screen.AllScreens.Length > 1 Then
                     For Each scr In Screen.AllScreens
                         If logMultiScreen = scr.DeviceName Then
-                            DisplayClient.Location = New Point(scr.WorkingArea.Location.X, 0)
+                            DisplayClient.Location = New Point(scr.WorkingArea.Location.X, scr.WorkingArea.Location.Y)
                             Exit For
                         End If
                     Next
@@ -291,8 +291,6 @@ Partial Public Class Form1
 
                 CashlogyIP = ip_txt.Text
                 CashlogyPORT = port_txt.Text
-                CashlogyIP = "127.0.0.1"
-                CashlogyPORT = "8092"
                 clientSocket.Connect(CashlogyIP, CashlogyPORT)
                 STATUT.Text = " PRET "
                 connexionTCP = True

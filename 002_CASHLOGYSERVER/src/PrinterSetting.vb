@@ -13,9 +13,8 @@ Partial Public Class PrinterSetting
         Prndlg.PrinterSettings.PrinterName = ""
         ' Display the dialog box to permit the user to select the printer 
         ' that will be used for printing.
-        Prndlg.ShowDialog()
-        ' Set the name of the printer
-        Printer1.Text = Prndlg.PrinterSettings.PrinterName
+        ' Set the name of the printer, unless the dialog is cancelled
+        If Prndlg.ShowDialog() = Windows.Forms.DialogResult.OK Then Printer1.Text = Prndlg.PrinterSettings.PrinterName
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -102,7 +101,7 @@ Partial Public Class PrinterSetting
     Friend Property LogshopTicket As String
         Get
             If My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "LogshopTicket", Nothing) Is Nothing Then
-                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "LogshopTicket", Application.StartupPath)
+                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "LogshopTicket", "")
                 Return ""
             Else
                 Return (My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "LogshopTicket", Nothing)).ToString
@@ -219,6 +218,12 @@ Partial Public Class PrinterSetting
             OptGuichet.Checked = True
         Else
             OptGuichet.Checked = False
+        End If
+
+        If logActiveTicket = "1" Then
+            ActiveTicket.Checked = True
+        Else
+            ActiveTicket.Checked = False
         End If
     End Sub
 

@@ -12,7 +12,6 @@ Public Class ProcessWaiting
     Private Sub ProcessWaiting_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' Repositioning on each paint keeps this window over the main one as it moves.
         Me.Location = Form1.Location
-        Me.Invalidate()
 
     End Sub
 
