@@ -25,8 +25,8 @@ Partial Public Class Form1
             Exit Sub
         End If
         If Busy = True Then Exit Sub
-        Dim result3 As DialogResult = MessageBox.Show("CONFIRMATION ?", "CASHLOGY SERVER", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-        If result3 = System.Windows.Forms.DialogResult.No Then
+        Dim answer As DialogResult = MessageBox.Show("CONFIRMATION ?", "CASHLOGY SERVER", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+        If answer = System.Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
         LoginPSW.ShowDialog()
@@ -386,8 +386,8 @@ Partial Public Class Form1
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         ' Cancel applies only while Busy is True.
         If Busy = False Then Exit Sub
-        Dim result3 As DialogResult = MessageBox.Show("CONFIRMATION ?", "CASHLOGY SERVER", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-        If result3 = System.Windows.Forms.DialogResult.No Then
+        Dim answer As DialogResult = MessageBox.Show("CONFIRMATION ?", "CASHLOGY SERVER", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+        If answer = System.Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
 

@@ -94,22 +94,22 @@ Partial Public Class Form1
 
 
     'MULTIDISPLAY******************************************
-    Public Delegate Sub setProgressDelegate(ByVal paramValue1 As String, ByVal paramValue2 As String, ByVal paramValue3 As String, ByVal MyForm As String)
+    Public Delegate Sub setProgressDelegate(ByVal amountToPay As String, ByVal amountReceived As String, ByVal amountToReturn As String, ByVal formName As String)
 
-    Public Sub setProgress(ByVal paramValue1 As String, _
-ByVal paramValue2 As String, _
-ByVal paramValue3 As String, _
-ByVal MyForm As String)
+    Public Sub setProgress(ByVal amountToPay As String, _
+ByVal amountReceived As String, _
+ByVal amountToReturn As String, _
+ByVal formName As String)
         If Me.InvokeRequired Then
-            Me.Invoke(New setProgressDelegate(AddressOf setProgress), New Object() {paramValue1, paramValue2, paramValue3, MyForm})
+            Me.Invoke(New setProgressDelegate(AddressOf setProgress), New Object() {amountToPay, amountReceived, amountToReturn, formName})
         Else
-            If MyForm = "UpdateForm1" Then
-                APAYERclient = paramValue1
-                RECUclient = paramValue2
-                ARENDREclient = paramValue3
-                logAPAYERclient = paramValue1
-                logRECUclient = paramValue2
-                logARENDREclient = paramValue3
+            If formName = "UpdateForm1" Then
+                APAYERclient = amountToPay
+                RECUclient = amountReceived
+                ARENDREclient = amountToReturn
+                logAPAYERclient = amountToPay
+                logRECUclient = amountReceived
+                logARENDREclient = amountToReturn
 
             End If
         End If
@@ -367,11 +367,11 @@ ByVal MyForm As String)
     Private Sub UpdateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateToolStripMenuItem.Click
         FolderBrowserDialog1.SelectedPath = Application.StartupPath
         FolderBrowserDialog1.ShowDialog()
-        Dim Myfile As String = FolderBrowserDialog1.SelectedPath
-        If Myfile = "" Then
+        Dim updateFolder As String = FolderBrowserDialog1.SelectedPath
+        If updateFolder = "" Then
         Else
-            My.Computer.Network.DownloadFile("http://update.mitarel.eu/update/cashlogy/CashLogyServer.rar", Myfile & "\\CashLogyServer.rar")
-            My.Computer.Network.DownloadFile("http://update.mitarel.eu/update/cashlogy/CashlogyClient.rar", Myfile & "\\CashLogyClient.rar")
+            My.Computer.Network.DownloadFile("http://update.mitarel.eu/update/cashlogy/CashLogyServer.rar", updateFolder & "\\CashLogyServer.rar")
+            My.Computer.Network.DownloadFile("http://update.mitarel.eu/update/cashlogy/CashlogyClient.rar", updateFolder & "\\CashLogyClient.rar")
         End If
 
     End Sub

@@ -34,9 +34,9 @@ Partial Public Class Form1
     Private Sub Button17_Click(sender As Object, e As EventArgs) Handles Button17.Click
         Try
             ' Failures to start the batch file are ignored.
-            Dim Saisir_btn As New ProcessStartInfo(Application.StartupPath + "\\" + "clavier.bat")
-            Saisir_btn.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(Saisir_btn)
+            Dim startInfo As New ProcessStartInfo(Application.StartupPath + "\\" + "clavier.bat")
+            startInfo.WindowStyle = ProcessWindowStyle.Hidden
+            Process.Start(startInfo)
         Catch ex As Exception
 
         End Try
@@ -195,10 +195,10 @@ Partial Public Class Form1
 
             If logdualscreen = "1" Then
                 If Screen.AllScreens.Length > 1 Then
-                    Dim ofd As Screen
-                    For Each ofd In Screen.AllScreens
-                        If logMultiScreen = ofd.DeviceName Then
-                            DisplayClient.Location = New Point(CInt(ofd.WorkingArea.Location.X + 100), ofd.WorkingArea.Location.Y)
+                    Dim scr As Screen
+                    For Each scr In Screen.AllScreens
+                        If logMultiScreen = scr.DeviceName Then
+                            DisplayClient.Location = New Point(CInt(scr.WorkingArea.Location.X + 100), scr.WorkingArea.Location.Y)
                         End If
                     Next
                 End If
@@ -220,16 +220,16 @@ Partial Public Class Form1
             End Try
             Try
                 If ServerSocket.CashlogyClientBusy = "1" Then
-                    Dim ofd As ServerSocket.Connection
-                    For Each ofd In ServerSocket.list
-                        If ofd.nick = ServerSocket.PosConnected Then
+                    Dim till As ServerSocket.Connection
+                    For Each till In ServerSocket.list
+                        If till.nick = ServerSocket.PosConnected Then
                         Else
                             If ServerSocket.LogNetwork = "#ER:BUSY#" And ServerSocket.PosConnected = "CASHLOGY SERVER" Then
-                                ofd.streamw.WriteLine("#ER:BUSY#" + "CASHLOGY SERVER")
-                                ofd.streamw.Flush()
+                                till.streamw.WriteLine("#ER:BUSY#" + "CASHLOGY SERVER")
+                                till.streamw.Flush()
                             Else
-                                ofd.streamw.WriteLine("#ER:BUSY#" + ServerSocket.PosConnected)
-                                ofd.streamw.Flush()
+                                till.streamw.WriteLine("#ER:BUSY#" + ServerSocket.PosConnected)
+                                till.streamw.Flush()
                             End If
 
                         End If
@@ -303,7 +303,7 @@ Partial Public Class Form1
         TextBox2.Refresh()
         Try
             CashlogyResponse = ""
-            Dim acceuil As String
+            Dim montant As String
             APAYER = TextBox2.Text
             RECU = "0"
             ARENDRE = "0"
@@ -313,7 +313,7 @@ Partial Public Class Form1
             ' A non-numeric amount throws here, before anything is sent to the machine.
             TextBox5.Text = FormatNumber(TextBox2.Text, 2)
 
-            acceuil = CDbl(TextBox2.Text) * 100
+            montant = CDbl(TextBox2.Text) * 100
             Dim MyString As String
             MyString = "#B#a#b#c#"
             If logdualscreen = "1" Then

@@ -309,9 +309,9 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub execute_bal(ByVal bal As String)
         Try
-            Dim MyProcess As New ProcessStartInfo(bal)
-            MyProcess.WindowStyle = ProcessWindowStyle.Normal
-            Process.Start(MyProcess)
+            Dim startInfo As New ProcessStartInfo(bal)
+            startInfo.WindowStyle = ProcessWindowStyle.Normal
+            Process.Start(startInfo)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -319,16 +319,16 @@ Partial Public Class Form1
 
     Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
         ' exe file selection
-        Dim saveFileDialog1 As New OpenFileDialog()
+        Dim openFile As New OpenFileDialog()
 
-        saveFileDialog1.RestoreDirectory = True
-        saveFileDialog1.Filter = "exe Files (*.exe)|*.exe"
-        saveFileDialog1.FilterIndex = 1
+        openFile.RestoreDirectory = True
+        openFile.Filter = "exe Files (*.exe)|*.exe"
+        openFile.FilterIndex = 1
         ' Cancelling leaves the stored path unchanged.
-        If saveFileDialog1.ShowDialog(Me) = DialogResult.OK Then
+        If openFile.ShowDialog(Me) = DialogResult.OK Then
 
-            saveFileDialog1.FileName = saveFileDialog1.FileName
-            TextBox1.Text = saveFileDialog1.FileName
+            openFile.FileName = openFile.FileName
+            TextBox1.Text = openFile.FileName
             CASHLOGY = TextBox1.Text
         Else
             Exit Sub

@@ -17,34 +17,34 @@ Public Class Form1
         ' Blocks the UI thread for 2000 ms between writing the flags and killing the processes.
         System.Threading.Thread.Sleep(2000)
 
-        Dim processes() As Process = Process.GetProcessesByName("CashDro")
-        processes = Process.GetProcessesByName("CashDro")
-        For Each Process As Process In processes
+        Dim cashDroProcesses() As Process = Process.GetProcessesByName("CashDro")
+        cashDroProcesses = Process.GetProcessesByName("CashDro")
+        For Each proc As Process In cashDroProcesses
             ' Kill does not wait for exit. If Kill throws, for a process that has already exited
             ' or is denied, Close is skipped and the error is dropped.
             Try
-                Process.Kill()
-                Process.Close()
+                proc.Kill()
+                proc.Close()
             Catch
             End Try
         Next
 
-        Dim processes1() As Process = Process.GetProcessesByName("CashlogyClient")
-        processes1 = Process.GetProcessesByName("CashlogyClient")
-        For Each Process1 As Process In processes1
+        Dim clientProcesses() As Process = Process.GetProcessesByName("CashlogyClient")
+        clientProcesses = Process.GetProcessesByName("CashlogyClient")
+        For Each proc As Process In clientProcesses
             Try
-                Process1.Kill()
-                Process1.Close()
+                proc.Kill()
+                proc.Close()
             Catch
             End Try
         Next
 
-        Dim processes2() As Process = Process.GetProcessesByName("CashlogyServer")
-        processes2 = Process.GetProcessesByName("CashlogyServer")
-        For Each Process2 As Process In processes2
+        Dim serverProcesses() As Process = Process.GetProcessesByName("CashlogyServer")
+        serverProcesses = Process.GetProcessesByName("CashlogyServer")
+        For Each proc As Process In serverProcesses
             Try
-                Process2.Kill()
-                Process2.Close()
+                proc.Kill()
+                proc.Close()
             Catch
             End Try
         Next

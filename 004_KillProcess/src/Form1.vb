@@ -8,7 +8,7 @@ Public Class Form1
         Dim myResult As DialogResult
         Dim restoConcept As Process()
         Dim retailConcept As Process()
-        Dim pracProcess As Process
+        Dim runningProcess As Process
         'Confirmation pour fermer les deux silmultanément 
         myResult = MessageBox.Show("CONFIRMATION ?", "MitaRel", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If myResult = DialogResult.No Then
@@ -16,14 +16,14 @@ Public Class Form1
         End If
         'Fermer les deux silmultanément 
         restoConcept = Process.GetProcessesByName("restoconcept")
-        For Each pracProcess In restoConcept
+        For Each runningProcess In restoConcept
             ' Errors are swallowed per process, so one that has already exited or cannot be killed
             ' does not stop the loop.
-            Try : pracProcess.Kill() : pracProcess.Close() : Catch : End Try
+            Try : runningProcess.Kill() : runningProcess.Close() : Catch : End Try
         Next
         retailConcept = Process.GetProcessesByName("retailconcept")
-        For Each pracProcess In retailConcept
-            Try : pracProcess.Kill() : pracProcess.Close() : Catch : End Try
+        For Each runningProcess In retailConcept
+            Try : runningProcess.Kill() : runningProcess.Close() : Catch : End Try
         Next
         ' Kill does not wait for the process to exit, so this half-second pause lets the old
         ' instances end before a new one starts. The form is blocked during the pause.
@@ -58,7 +58,7 @@ Public Class Form1
         Dim myResult As DialogResult
         Dim restoConcept As Process()
         Dim retailConcept As Process()
-        Dim pracProcess As Process
+        Dim runningProcess As Process
         'Confirmation pour fermer les deux silmultanément 
         myResult = MessageBox.Show("CONFIRMATION ?", "MitaRel", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If myResult = DialogResult.No Then
@@ -66,12 +66,12 @@ Public Class Form1
         End If
         'Fermer les deux silmultanément 
         restoConcept = Process.GetProcessesByName("restoconcept")
-        For Each pracProcess In restoConcept
-            Try : pracProcess.Kill() : pracProcess.Close() : Catch : End Try
+        For Each runningProcess In restoConcept
+            Try : runningProcess.Kill() : runningProcess.Close() : Catch : End Try
         Next
         retailConcept = Process.GetProcessesByName("retailconcept")
-        For Each pracProcess In retailConcept
-            Try : pracProcess.Kill() : pracProcess.Close() : Catch : End Try
+        For Each runningProcess In retailConcept
+            Try : runningProcess.Kill() : runningProcess.Close() : Catch : End Try
         Next
         Threading.Thread.Sleep(500)
     End Sub
@@ -130,10 +130,10 @@ Public Class Form1
     End Property
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         Dim myResult As DialogResult
-        Dim chashDro As Process()
+        Dim cashDro As Process()
         Dim cashlogyClient As Process()
         Dim cashlogyServer As Process()
-        Dim pracprocess As Process
+        Dim runningProcess As Process
         Dim failures As String = ""
         myResult = MessageBox.Show("CONFIRMATION ?", "MitaRel", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If myResult = DialogResult.No Then Exit Sub
@@ -142,21 +142,21 @@ Public Class Form1
         PaymentStatus = "-1"
         BusyStatus = "0"
 
-        chashDro = Process.GetProcessesByName("CashDro")
-        chashDro = Process.GetProcessesByName("CashDro")
-        For Each pracprocess In chashDro
-            Try : pracprocess.Kill() : pracprocess.Close() : Catch ex As Exception : failures &= ex.Message & vbNewLine : End Try
+        cashDro = Process.GetProcessesByName("CashDro")
+        cashDro = Process.GetProcessesByName("CashDro")
+        For Each runningProcess In cashDro
+            Try : runningProcess.Kill() : runningProcess.Close() : Catch ex As Exception : failures &= ex.Message & vbNewLine : End Try
         Next
 
         cashlogyClient = Process.GetProcessesByName("CashlogyClient")
         cashlogyClient = Process.GetProcessesByName("CashlogyClient")
-        For Each pracprocess In cashlogyClient
-            Try : pracprocess.Kill() : pracprocess.Close() : Catch ex As Exception : failures &= ex.Message & vbNewLine : End Try
+        For Each runningProcess In cashlogyClient
+            Try : runningProcess.Kill() : runningProcess.Close() : Catch ex As Exception : failures &= ex.Message & vbNewLine : End Try
         Next
         cashlogyServer = Process.GetProcessesByName("CashlogyServer")
         cashlogyServer = Process.GetProcessesByName("CashlogyServer")
-        For Each pracprocess In cashlogyServer
-            Try : pracprocess.Kill() : pracprocess.Close() : Catch ex As Exception : failures &= ex.Message & vbNewLine : End Try
+        For Each runningProcess In cashlogyServer
+            Try : runningProcess.Kill() : runningProcess.Close() : Catch ex As Exception : failures &= ex.Message & vbNewLine : End Try
         Next
         ' This is written only after all three kill loops finish. The getter returns "0" when the
         ' value is absent.
