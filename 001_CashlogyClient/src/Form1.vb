@@ -214,8 +214,6 @@ Public Class Form1
                         t.close()
                     Catch
                     End Try
-                Else
-                    CashlogyResponse = CashlogyResponse
                 End If
             Catch ex As Exception
                 Try
@@ -539,7 +537,6 @@ Public Class Form1
 
             Try
                 If CashlogyResponse = "" Then
-                    CashlogyResponse = CashlogyResponse
                     Continue While
                 End If
                 If CashlogyResponse = "#JJ#" Then
@@ -656,7 +653,7 @@ Public Class Form1
         End If
         Dim file1Contents As String = My.Computer.FileSystem.ReadAllText(Application.StartupPath & "\\amount.txt")
         If IsNumeric(file1Contents) Then
-            If CDbl(file1Contents) = CDbl("-780626") Then
+            If CDbl(file1Contents) = -780626 Then
                 File.WriteAllText(Application.StartupPath & "\\amount.txt", FormatNumber(0))
                 Timer2.Enabled = False
                 Timer1.Enabled = False
@@ -874,10 +871,7 @@ Public Class Form1
         End If
     End Sub
     Public Function ajout_arrondi(AMOUNT As String)
-        Dim Finally_Check As Boolean = True
-        Dim FINALLY_ER As Double = 0
         Dim LAST As String
-        Dim x As Double = 0
         Dim Y As Double = CDbl(AMOUNT)
         Dim RES As String = FormatNumber(AMOUNT)
         Dim st As String = ""
@@ -886,19 +880,13 @@ Public Class Form1
         If IsNumeric(st) And st.IndexOf(",") >= 0 Then
 
             LAST = Strings.Right(st, 1)
-            x = CDbl(LAST)
 
-            If Val(LAST) < 3 Then Finally_Check = True : LAST = "0" : x = Math.Abs((x - 0) / 100) : st = st.Substring(0, st.Length - 1) : st += "0"
-            If Val(LAST) > 7 Then x = Math.Abs((x - 10) / 100) : Finally_Check = False : Dim z As Double = 0 : z = (10 - LAST) / 100 : Y = CDbl(st) + z : st = FormatNumber(Y, 2)
+            If Val(LAST) < 3 Then LAST = "0" : st = st.Substring(0, st.Length - 1) : st += "0"
+            If Val(LAST) > 7 Then Dim z As Double = 0 : z = (10 - LAST) / 100 : Y = CDbl(st) + z : st = FormatNumber(Y, 2)
             If Val(LAST) >= 3 And Val(LAST) <= 7 Then
-                x = Math.Abs((x - 5) / 100)
-                If Val(LAST) >= 3 And Val(LAST) <= 5 Then Finally_Check = False
-                If Val(LAST) <= 7 And Val(LAST) > 5 Then Finally_Check = True
                 LAST = "5"
                 st = st.Substring(0, st.Length - 1) : st += "5"
             End If
-            FINALLY_ER = FormatNumber(st, 2)
-            FINALLY_ER = FormatCurrency((st), 2)
             Y = CDbl(st)
         End If
         Return Y
@@ -912,7 +900,7 @@ Public Class Form1
                     If IsNumeric(file1Contents) Then
                         CashlogyResponse = ""
                         SaveCashlogyResponse = "*"
-                        If CDbl(file1Contents) <> 0 And CDbl(file1Contents) <> CDbl("-780626") Then
+                        If CDbl(file1Contents) <> 0 And CDbl(file1Contents) <> -780626 Then
 
                             PaymentStatus = "0"
                             GroupConfig.Visible = False
@@ -936,7 +924,7 @@ Public Class Form1
                         Else
                             If logLockKeyboard = "1" Then WindowState = Windows.Forms.FormWindowState.Minimized
 
-                            If CDbl(file1Contents) = CDbl("-780626") Then
+                            If CDbl(file1Contents) = -780626 Then
 
                                 GroupConfig.Visible = True
                                 Timer2.Enabled = False

@@ -74,7 +74,6 @@ Partial Public Class Form1
         Try
             Dim message As String = "#J#"
             Dim clientSocket As New System.Net.Sockets.TcpClient()
-            clientSocket = New System.Net.Sockets.TcpClient()
             clientSocket.Connect(ip_txt.Text, CInt(port_txt.Text))
             Dim serverStream As NetworkStream = clientSocket.GetStream()
 
@@ -93,7 +92,7 @@ Partial Public Class Form1
                 If IsNumeric(reply(2)) = True Then
                     ' Takes the machine's figure when it exceeds what polling already recorded.
                     If CDbl(reply(2)) / 100 > RECU Then
-                        RECU = CDbl(FormatNumber((reply(2)), 2)) / 100
+                        RECU = CDbl(FormatNumber(reply(2), 2)) / 100
                         ARENDRE = CDbl(APAYER) - CDbl(RECU)
                         ARENDRE = FormatNumber(ARENDRE, 2)
                     End If
@@ -141,7 +140,7 @@ Partial Public Class Form1
                 Else
                     ' Full payment: ARENDRE becomes APAYER minus RECU, negative when change is
                     ' due.
-                    RECU = CDbl(FormatNumber((reply(2)), 2)) / 100
+                    RECU = CDbl(FormatNumber(reply(2), 2)) / 100
                     ARENDRE = CDbl(APAYER) - CDbl(RECU)
                     ARENDRE = FormatNumber(ARENDRE, 2)
                     RECU = Replace(RECU, ".", "")
@@ -267,7 +266,7 @@ Partial Public Class Form1
                 ' Any error during a poll ends the loop, so the amounts below are reset and the
                 ' payment is no longer watched.
                 END_PROCESS = True
-                MsgBox(e.Message & Chr(13) & "Socket=" & clientSocket.Connected & Chr(13) & "IP=" & ip_txt.Text & ":" & port_txt.Text, MsgBoxStyle.OkOnly, "CheckCashLogy")
+                MsgBox(e.Message & vbCr & "Socket=" & clientSocket.Connected & vbCr & "IP=" & ip_txt.Text & ":" & port_txt.Text, MsgBoxStyle.OkOnly, "CheckCashLogy")
                 clientSocket.Close()
             End Try
         End While
@@ -307,24 +306,22 @@ Partial Public Class Form1
             Dim SessionH As String
             ' The session stamp is yyMMddHHmmss, so a time of 14:05:09 ends it in "140509".
             SessionH = Now.ToString("yyMMdd")
-            Dim temp As String = SessionH
             If Now.Hour < 10 Then
-                temp = temp & "0" & CStr(Now.Hour)
+                SessionH = SessionH & "0" & Now.Hour
             Else
-                temp = temp & "" & CStr(Now.Hour)
+                SessionH = SessionH & "" & Now.Hour
             End If
             If Now.Minute < 10 Then
-                temp = temp & "0" & CStr(Now.Minute)
+                SessionH = SessionH & "0" & Now.Minute
             Else
-                temp = temp & "" & CStr(Now.Minute)
+                SessionH = SessionH & "" & Now.Minute
             End If
             If Now.Second < 10 Then
-                temp = temp & "0" & CStr(Now.Second)
+                SessionH = SessionH & "0" & Now.Second
             Else
-                temp = temp & "" & CStr(Now.Second)
+                SessionH = SessionH & "" & Now.Second
             End If
 
-            SessionH = temp
             If IsNumeric(TextBox2.Text) = False Then MsgBox("ERROR TOTAL : " & TextBox2.Text, vbCritical, "CASHLOGY SERVER") : Exit Sub
             END_PROCESS = False
             CashlogyResponse = ""
@@ -443,7 +440,6 @@ Partial Public Class Form1
         Try
 
             Dim clientSocket As New System.Net.Sockets.TcpClient()
-            clientSocket = New System.Net.Sockets.TcpClient()
 
             clientSocket.Connect(ip_txt.Text, CInt(port_txt.Text))
 
@@ -482,7 +478,6 @@ Partial Public Class Form1
         Try
 
             Dim clientSocket As New System.Net.Sockets.TcpClient()
-            clientSocket = New System.Net.Sockets.TcpClient()
 
             clientSocket.Connect(ip_txt.Text, CInt(port_txt.Text))
 

@@ -154,7 +154,6 @@ Partial Public Class Form1
             ' example, 9:05:07 appends "090507".
             Dates_S = DateTime.Now.ToString("yyMMdd")
 
-            Temps_S = Dates_S
             If Now.Hour < 10 Then
                 Temps_S = Dates_S & "0" & Now.Hour
             Else
@@ -362,7 +361,6 @@ Partial Public Class Form1
 
 
             Dim pname_paiement As Process() = Process.GetProcessesByName("CashlogyClient")
-            pname_paiement = Process.GetProcessesByName("CashlogyClient")
             For Each pname In pname_paiement
                 Try
                     pname.Kill()
@@ -375,7 +373,6 @@ Partial Public Class Form1
             Dim pname_Server As Process()
             ' If this executable is itself named CashlogyServer, this loop ends it and nothing
             ' after it runs.
-            pname_Server = Process.GetProcessesByName("CashlogyServer")
             pname_Server = Process.GetProcessesByName("CashlogyServer")
             For Each pnameserver In pname_Server
                 Try
@@ -590,7 +587,6 @@ Partial Public Class Form1
 
         Dim montant As String
         Dim Texte As String
-        Texte = ""
 
         Thread.Sleep(500)
 
@@ -612,7 +608,6 @@ Partial Public Class Form1
             Me.Invalidate()
             ' PROCESS EN COURS 
 
-            clientSocket_paiement = New TcpClient()
             clientSocket_paiement.Connect(ip_txt.Text, CInt(port_txt.Text))
             Dim serverStream_paiement As NetworkStream = clientSocket_paiement.GetStream()
             Dim outStream_paiement As Byte() = System.Text.Encoding.ASCII.GetBytes(Texte)

@@ -237,7 +237,7 @@ ByVal formName As String)
                 My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "LogScanFileAuto", "0")
                 Return "0"
             End If
-            Return ((My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "LogScanFileAuto", Nothing)).ToString)
+            Return My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "LogScanFileAuto", Nothing).ToString
         End Get
         Set(ByVal Value As String)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "LogScanFileAuto", Value)
@@ -498,7 +498,7 @@ ByVal formName As String)
     End Sub
 
     Private Sub TextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox2.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Button12_Click(sender, e)
         End If
     End Sub

@@ -50,7 +50,6 @@ Partial Public Class Form1
         ' rest of the shutdown.
         Try
             Dim processes() As Process = Process.GetProcessesByName("CashlogyClient")
-            processes = Process.GetProcessesByName("CashlogyClient")
             For Each p As Process In processes
                 Try
                     p.Kill()
@@ -59,7 +58,6 @@ Partial Public Class Form1
                 End Try
             Next
             Dim processes_CashlogyServer() As Process = Process.GetProcessesByName("CashlogyServer")
-            processes_CashlogyServer = Process.GetProcessesByName("CashlogyServer")
             For Each p As Process In processes_CashlogyServer
                 Try
                     p.Kill()
@@ -174,12 +172,12 @@ Partial Public Class Form1
                     STATUT.BackColor = Color.RoyalBlue
                     Busy = False
                     ' The amounts are cleared only while the TCP connection flag is set.
-                    TextBox5.Text = CStr(0)
-                    TextBox6.Text = CStr(0)
-                    TextBox7.Text = CStr(0)
-                    logAPAYERclient = CStr(0)
-                    logRECUclient = CStr(0)
-                    logARENDREclient = CStr(0)
+                    TextBox5.Text = "0"
+                    TextBox6.Text = "0"
+                    TextBox7.Text = "0"
+                    logAPAYERclient = "0"
+                    logRECUclient = "0"
+                    logARENDREclient = "0"
                     ServerSocket.ForceCancel = "0"
                 End If
 
@@ -198,7 +196,7 @@ Partial Public Class Form1
                     Dim scr As Screen
                     For Each scr In Screen.AllScreens
                         If logMultiScreen = scr.DeviceName Then
-                            DisplayClient.Location = New Point(CInt(scr.WorkingArea.Location.X + 100), scr.WorkingArea.Location.Y)
+                            DisplayClient.Location = New Point(scr.WorkingArea.Location.X + 100, scr.WorkingArea.Location.Y)
                         End If
                     Next
                 End If
@@ -317,12 +315,12 @@ Partial Public Class Form1
             Dim MyString As String
             MyString = "#B#a#b#c#"
             If logdualscreen = "1" Then
-                MyString = MyString.Replace("a", CStr(0))
+                MyString = MyString.Replace("a", "0")
             Else
-                MyString = MyString.Replace("a", CStr(0))
+                MyString = MyString.Replace("a", "0")
             End If
-            MyString = MyString.Replace("b", CStr(0))
-            MyString = MyString.Replace("c", CStr(0))
+            MyString = MyString.Replace("b", "0")
+            MyString = MyString.Replace("c", "0")
             ' A false END_PROCESS marks a local payment in progress. Timer1 then shows OCCUPER and
             ' sets CashlogyLocalBusy, and Button13 refuses to open.
             END_PROCESS = False
@@ -384,7 +382,7 @@ Partial Public Class Form1
             serverStream.Flush()
             ' The array is 65537 bytes, so unused bytes stay zero and appear as NUL characters at
             ' the end of returndata.
-            inStream = New Byte((65536)) {}
+            inStream = New Byte(65536) {}
             serverStream.Read(inStream, 0, inStream.Length)
             Dim returndata As String = ASCIIEncoding.ASCII.GetString(inStream)
             CashlogyResponse = returndata
@@ -402,7 +400,7 @@ Partial Public Class Form1
                     ' and an amount of 1250, RECU becomes 12.5, and with APAYER 20, ARENDRE
                     ' becomes 7.50.
                     If CDbl(Tableau(2)) / 100 > CDbl(RECU) Then
-                        RECU = CStr(CDbl(FormatNumber(Tableau(2), 2)) / 100)
+                        RECU = CDbl(FormatNumber(Tableau(2), 2)) / 100
                         ARENDRE = CDbl(APAYER) - CDbl(RECU)
                         ARENDRE = FormatNumber(ARENDRE, 2)
                     End If
@@ -431,15 +429,15 @@ Partial Public Class Form1
                     End If
                     ' All amounts and their log copies are zeroed so Timer1 does not show the
                     ' cancelled payment again.
-                    TextBox5.Text = CStr(0)
-                    TextBox6.Text = CStr(0)
-                    TextBox7.Text = CStr(0)
-                    RECU = CStr(0)
-                    ARENDRE = CStr(0)
-                    APAYER = CStr(0)
-                    logAPAYERclient = CStr(0)
-                    logRECUclient = CStr(0)
-                    logARENDREclient = CStr(0)
+                    TextBox5.Text = "0"
+                    TextBox6.Text = "0"
+                    TextBox7.Text = "0"
+                    RECU = "0"
+                    ARENDRE = "0"
+                    APAYER = "0"
+                    logAPAYERclient = "0"
+                    logRECUclient = "0"
+                    logARENDREclient = "0"
                 End If
 
             End If

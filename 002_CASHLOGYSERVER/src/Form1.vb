@@ -45,10 +45,6 @@ Partial Public Class Form1
         MultiScreen.Items.Add("")
         For Each scr In Screen.AllScreens
             MultiScreen.Items.Add(scr.DeviceName)
-            Dim w As Integer = scr.WorkingArea.X
-            Dim h As Integer = scr.WorkingArea.Y
-            Dim loc As Point = New Point(scr.WorkingArea.Location.X, 0)
-            loc = loc
         Next
         MultiScreen.Text = logMultiScreen
         ServerSocket.ForceCancel = "0"
@@ -287,8 +283,6 @@ Partial Public Class Form1
         Try
             If connexionTCP = False Then
 
-                connexionTCP = False
-
                 CashlogyIP = ip_txt.Text
                 CashlogyPORT = port_txt.Text
                 clientSocket.Connect(CashlogyIP, CashlogyPORT)
@@ -327,7 +321,6 @@ Partial Public Class Form1
         ' Cancelling leaves the stored path unchanged.
         If openFile.ShowDialog(Me) = DialogResult.OK Then
 
-            openFile.FileName = openFile.FileName
             TextBox1.Text = openFile.FileName
             CASHLOGY = TextBox1.Text
         Else

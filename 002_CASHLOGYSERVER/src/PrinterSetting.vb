@@ -1,4 +1,3 @@
-Imports System.Globalization
 Imports Microsoft.Win32
 
 
@@ -335,7 +334,6 @@ Partial Public Class PrinterSetting
 
                 eCut = Chr(27) & "i"
 
-                Dim ci = CultureInfo.CurrentCulture
                 '------------------------------------------------------------------------------------------------------------
 
                 PrinterName = str

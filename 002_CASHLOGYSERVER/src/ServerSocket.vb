@@ -61,7 +61,7 @@ Public Class ServerSocket
                 My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "LogCashlogyServer", "0")
                 Return "0"
             End If
-            Return ((My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "LogCashlogyServer", Nothing)).ToString)
+            Return My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "LogCashlogyServer", Nothing).ToString
         End Get
         Set(ByVal Value As String)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "LogCashlogyServer", Value)
@@ -74,7 +74,7 @@ Public Class ServerSocket
                 My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "Logsetting", "0")
                 Return "0"
             End If
-            Return ((My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "Logsetting", Nothing)).ToString)
+            Return My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "Logsetting", Nothing).ToString
         End Get
         Set(ByVal Value As String)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\MITAREL\Cashlogy", "Logsetting", Value)

@@ -18,7 +18,6 @@ Public Class Form1
         System.Threading.Thread.Sleep(2000)
 
         Dim cashDroProcesses() As Process = Process.GetProcessesByName("CashDro")
-        cashDroProcesses = Process.GetProcessesByName("CashDro")
         For Each proc As Process In cashDroProcesses
             ' Kill does not wait for exit. If Kill throws, for a process that has already exited
             ' or is denied, Close is skipped and the error is dropped.
@@ -30,7 +29,6 @@ Public Class Form1
         Next
 
         Dim clientProcesses() As Process = Process.GetProcessesByName("CashlogyClient")
-        clientProcesses = Process.GetProcessesByName("CashlogyClient")
         For Each proc As Process In clientProcesses
             Try
                 proc.Kill()
@@ -40,7 +38,6 @@ Public Class Form1
         Next
 
         Dim serverProcesses() As Process = Process.GetProcessesByName("CashlogyServer")
-        serverProcesses = Process.GetProcessesByName("CashlogyServer")
         For Each proc As Process In serverProcesses
             Try
                 proc.Kill()

@@ -143,17 +143,14 @@ Public Class Form1
         BusyStatus = "0"
 
         cashDro = Process.GetProcessesByName("CashDro")
-        cashDro = Process.GetProcessesByName("CashDro")
         For Each runningProcess In cashDro
             Try : runningProcess.Kill() : runningProcess.Close() : Catch ex As Exception : failures &= ex.Message & vbNewLine : End Try
         Next
 
         cashlogyClient = Process.GetProcessesByName("CashlogyClient")
-        cashlogyClient = Process.GetProcessesByName("CashlogyClient")
         For Each runningProcess In cashlogyClient
             Try : runningProcess.Kill() : runningProcess.Close() : Catch ex As Exception : failures &= ex.Message & vbNewLine : End Try
         Next
-        cashlogyServer = Process.GetProcessesByName("CashlogyServer")
         cashlogyServer = Process.GetProcessesByName("CashlogyServer")
         For Each runningProcess In cashlogyServer
             Try : runningProcess.Kill() : runningProcess.Close() : Catch ex As Exception : failures &= ex.Message & vbNewLine : End Try
