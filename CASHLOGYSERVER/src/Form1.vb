@@ -301,9 +301,9 @@ Partial Public Class Form1
     ''' <summary>
     ''' Errors from starting the file are shown in a message box, not rethrown.
     ''' </summary>
-    Private Sub execute_bal(ByVal bal As String)
+    Private Sub execute_bal(ByVal fileName As String)
         Try
-            Dim startInfo As New ProcessStartInfo(bal)
+            Dim startInfo As New ProcessStartInfo(fileName)
             startInfo.WindowStyle = ProcessWindowStyle.Normal
             Process.Start(startInfo)
         Catch ex As Exception

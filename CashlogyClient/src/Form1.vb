@@ -111,17 +111,17 @@ Public Class Form1
     Public Function MachineName() As String
         Dim objWMIService, colAdapters
         Dim objAdapter
-        Dim spaceslen As Integer
-        Dim spaces1 As String
+        Dim macLength As Integer
+        Dim macChar As String
         Dim MacAdd As String = ""
         Try
             objWMIService = GetObject("winmgmts:!\\.\root\cimv2")
             colAdapters = objWMIService.ExecQuery("Select * from Win32_NetworkAdapterConfiguration Where IPEnabled = True")
             For Each objAdapter In colAdapters
-                spaceslen = Len(objAdapter.MACAddress)
-                For i = 1 To spaceslen
-                    spaces1 = Mid(objAdapter.MACAddress, i, 1)
-                    If spaces1 <> ":" Then MacAdd = MacAdd & spaces1
+                macLength = Len(objAdapter.MACAddress)
+                For i = 1 To macLength
+                    macChar = Mid(objAdapter.MACAddress, i, 1)
+                    If macChar <> ":" Then MacAdd = MacAdd & macChar
                 Next
             Next
         Catch
@@ -200,7 +200,7 @@ Public Class Form1
     Private Sub Listen()
         While client.Connected
             Try
-                Me.Invoke(New DAddItem(AddressOf AddItem), streamr.ReadLine())
+                Me.Invoke(New DSetResponse(AddressOf SetResponse), streamr.ReadLine())
                 If IsNothing(CashlogyResponse) Then
                     Try
                         client.Close()
@@ -231,8 +231,8 @@ Public Class Form1
             End Try
         End While
     End Sub
-    Private Delegate Sub DAddItem(ByVal s As String)
-    Private Sub AddItem(ByVal s As String)
+    Private Delegate Sub DSetResponse(ByVal s As String)
+    Private Sub SetResponse(ByVal s As String)
         CashlogyResponse = s
 
     End Sub
